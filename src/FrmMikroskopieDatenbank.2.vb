@@ -32,7 +32,7 @@ Partial Public Class FrmMikroskopieDatenbank
     Dim WhereTeil As String = ""
     Dim FromTeil As String = "Objekte"
     Dim Delimiter As String = ""
-    Dim AktivesLinkObjekt As clsLinkObjekt = Nothing
+    Dim AktivesLinkObjekt As clsLinkList = Nothing
     ''' <summary>
     ''' Verhindert mehrfach auslösen von Speichern
     ''' </summary>

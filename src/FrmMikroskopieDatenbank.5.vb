@@ -5,6 +5,13 @@ Partial Public Class FrmMikroskopieDatenbank
 
     Dim obj As clsObjekt
     Dim Pictures As List(Of cBild)
+    Dim objCol As clsObjekte
+    Dim LL As clsLinkListCol
+    Dim ctexte As clsTexteCol
+    Dim ctext As clsTexte
+    Dim sucht As Boolean = False
+    Dim f_mark As Boolean = False
+    Dim FL_Liste_laden As Boolean = False
 
     ''' <summary>
     ''' Brings an older database up to the current schema. Every step first checks whether its

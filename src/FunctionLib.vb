@@ -225,11 +225,11 @@ Public Class FunctionLib
         If TimeOfDay >= #11:59:55 PM# Then Exit Sub
         Dim StartTime As Double
         Dim EndTime As Double
-        StartTime = Timer
+        StartTime = DateAndTime.Timer
         EndTime = StartTime + Second
         ' DoEvents keeps the window responsive, but clicks and other events run during the wait
         ' and can re-enter calling code.
-        While Timer < EndTime
+        While DateAndTime.Timer < EndTime
             Application.DoEvents()
         End While
     End Sub

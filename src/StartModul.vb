@@ -26,6 +26,13 @@ Module StartModul
     Friend ErrorText(10) As String
 
 
+    ''' <summary>
+    ''' Nummernkreise: 2 = freie Nummer, die beim Speichern eingegeben werden muss
+    ''' </summary>
+    Friend Enum nummernkreise
+        Kreis_Prüfen = 2
+    End Enum
+
     Friend colMyPrinters As ArrayList
     Friend idpiX As Single = 0
     Friend idpiY As Single = 0

@@ -164,3 +164,20 @@ Public Class clsFlexScreen
     End Sub
 
 End Class
+
+''' <summary>
+'''  Elemente der Klasse sammeln = Collection
+''' </summary>
+Friend Class Flexctrls
+    Inherits CollectionBase
+
+    ''' <summary>
+    '''  anhängen eines einzelnen Elementes
+    ''' </summary>
+    Function AddNew() As Flexctrl
+        Dim cItem As New Flexctrl
+        Me.List.Add(cItem)
+        Return cItem
+    End Function
+
+End Class
