@@ -1,0 +1,50 @@
+-- Datendatenbank MikrosDB.mdb, Stand nach DBsetup
+CREATE TABLE Objekte (
+    ID INTEGER PRIMARY KEY AUTOINCREMENT,
+    ObjektNr VARCHAR(20),
+    ObjektBezeichnung VARCHAR(255),
+    Datum DATETIME,
+    Schnitt VARCHAR(255),
+    Fixierung VARCHAR(255),
+    Bearbeitung VARCHAR(255),
+    Färbung VARCHAR(255),
+    Eideckung VARCHAR(255),
+    Bemerkung VARCHAR(255),
+    PicturePfad VARCHAR(255),
+    Bewertung INTEGER DEFAULT 0,
+    Box INTEGER DEFAULT 0,
+    VonNr INTEGER DEFAULT 0,
+    BisNr INTEGER DEFAULT 0,
+    Latein VARCHAR(100),
+    EinzelBilder BIT DEFAULT 0,
+    SofortAnzeige BIT DEFAULT 0,
+    Link1 VARCHAR(255),
+    Link2 VARCHAR(255),
+    Link3 VARCHAR(255),
+    Link4 VARCHAR(255)
+);
+CREATE INDEX ObjektNr_IX ON Objekte (ObjektNr);
+
+CREATE TABLE Pictures (
+    id INTEGER PRIMARY KEY AUTOINCREMENT,
+    ObjektID INTEGER DEFAULT 0,
+    Picture VARCHAR(255),
+    X INTEGER DEFAULT 0,
+    Y INTEGER DEFAULT 0,
+    Objektiv VARCHAR(50),
+    Kamera VARCHAR(50)
+);
+
+CREATE TABLE LinkList (
+    LinkID INTEGER PRIMARY KEY AUTOINCREMENT,
+    ObjektID INTEGER DEFAULT 0 REFERENCES Objekte (ID) ON UPDATE CASCADE ON DELETE CASCADE,
+    LinkBemerkung VARCHAR(100),
+    LinkGruppe VARCHAR(50),
+    LinkText VARCHAR(255)
+);
+CREATE INDEX LinkGruppe_IX ON LinkList (LinkGruppe);
+
+CREATE TABLE Schnitttext (id INTEGER PRIMARY KEY AUTOINCREMENT, Schnitttext VARCHAR(255));
+CREATE TABLE Fixiertext (id INTEGER PRIMARY KEY AUTOINCREMENT, Fixiertext VARCHAR(255));
+CREATE TABLE Färbetext (id INTEGER PRIMARY KEY AUTOINCREMENT, FärbeText VARCHAR(255));
+CREATE TABLE Eindecktext (id INTEGER PRIMARY KEY AUTOINCREMENT, Eindecktext VARCHAR(255));
