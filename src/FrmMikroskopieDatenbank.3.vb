@@ -434,7 +434,7 @@ Partial Public Class FrmMikroskopieDatenbank
         Return False
     End Function
 
-    Private Sub btnRunter_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnRunter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRunter.Click
         BildZeiger = BildZeiger + 4
         ' Paging keeps the last page full. With 10 pictures, 4 goes to 8 and is clamped to 6,
         ' showing pictures 6 to 9. With fewer than 4 pictures the result would be negative and is
@@ -533,7 +533,7 @@ Partial Public Class FrmMikroskopieDatenbank
         FlexScreen.ControlsReplace(Me)
     End Sub
 
-    Private Sub cbSprache_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbSprache_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSprache.SelectedIndexChanged
         If cbSprache.SelectedItem IsNot Nothing Then
             Dim Sp As String = cbSprache.SelectedItem.ToString
             Dim i As Integer = pp.Sprachen.GetNummer(Sp)
@@ -545,22 +545,22 @@ Partial Public Class FrmMikroskopieDatenbank
         Me.Close()
     End Sub
 
-    Private Sub btnSchnitt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSchnitt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSchnitt.Click
         ctexte = New clsTexteCol("Schnitttext")
         ZeigTextListe()
     End Sub
 
-    Private Sub btnfärben_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnfärben_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnfärben.Click
         ctexte = New clsTexteCol("Färbetext")
         ZeigTextListe()
     End Sub
 
-    Private Sub btnFixierung_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnFixierung_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFixierung.Click
         ctexte = New clsTexteCol("Fixiertext")
         ZeigTextListe()
     End Sub
 
-    Private Sub btnEindecken_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEindecken_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEindecken.Click
         ctexte = New clsTexteCol("Eindecktext")
         ZeigTextListe()
     End Sub
@@ -577,7 +577,7 @@ Partial Public Class FrmMikroskopieDatenbank
         lvTexte.EndUpdate()
     End Sub
 
-    Private Sub lvTexte_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lvTexte_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvTexte.Click
         If Me.lvTexte.SelectedItems IsNot Nothing Then
             If Me.lvTexte.SelectedItems.Count > 0 Then
                 If Not IsNothing(lvTexte.SelectedItems(0).Tag) Then
@@ -592,7 +592,7 @@ Partial Public Class FrmMikroskopieDatenbank
         End If
     End Sub
 
-    Private Sub btnTextSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnTextSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTextSave.Click
         tbxTexte.Enabled = False
         ' The box is disabled first, so even a blank text ends editing. A blank text is not saved,
         ' and the item stays in Tag.
@@ -609,7 +609,7 @@ Partial Public Class FrmMikroskopieDatenbank
         End If
     End Sub
 
-    Private Sub btnTextdelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnTextdelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTextdelete.Click
         tbxTexte.Enabled = False
         If Not IsNothing(tbxTexte.Tag) Then
             ctext = tbxTexte.Tag
@@ -621,7 +621,7 @@ Partial Public Class FrmMikroskopieDatenbank
         End If
     End Sub
 
-    Private Sub btnNeuerText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnNeuerText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNeuerText.Click
         ' Does nothing while ctext is Nothing. AddNew adds to whichever list the last button
         ' loaded into ctexte.
         If Not IsNothing(ctext) Then

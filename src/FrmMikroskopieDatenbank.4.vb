@@ -101,7 +101,7 @@ Partial Public Class FrmMikroskopieDatenbank
         e.Handled = True
     End Sub
 
-    Private Sub cbxBilderOrdner_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cbxBilderOrdner_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxBilderOrdner.CheckedChanged
         ' NoEvents suppresses writing to the INI while the checkbox is being set in code.
         If NoEvents Then Exit Sub
         pp.PicturesIntern = cbxBilderOrdner.Checked
@@ -133,13 +133,13 @@ Partial Public Class FrmMikroskopieDatenbank
 
 #Region "Speichermodus"
 
-    Private Sub rbFrei_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rbFrei_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbFrei.CheckedChanged
         SaveSpeichermodus()
     End Sub
-    Private Sub rbDate_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rbDate_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbDate.CheckedChanged
         SaveSpeichermodus()
     End Sub
-    Private Sub rbLdNum_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rbLdNum_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbLdNum.CheckedChanged
         SaveSpeichermodus()
     End Sub
 
@@ -174,7 +174,7 @@ Partial Public Class FrmMikroskopieDatenbank
 
 #Region "Suche"
 
-    Private Sub btnSuche_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnSuche_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSuche.Click
         btnSuche.Enabled = False
         If tbxSuchtext.Text.Trim <> "" Then
             If cbxSucheSpeichern.Checked Then
@@ -256,7 +256,7 @@ Partial Public Class FrmMikroskopieDatenbank
         Return S
     End Function
 
-    Private Sub tbxSuchtext_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub tbxSuchtext_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbxSuchtext.KeyPress
         ' Enter searches directly and does not save the search settings, unlike the search button.
         If e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Enter) Then
             e.Handled = True
@@ -270,7 +270,7 @@ Partial Public Class FrmMikroskopieDatenbank
 
 #Region "Drucken"
 
-    Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         Try
             ' The printout is a screenshot of TabPage1, so the buttons are hidden first to keep
             ' them off the page.
@@ -318,7 +318,7 @@ Partial Public Class FrmMikroskopieDatenbank
 
 #Region "Export"
 
-    Private Sub btnAlle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnAlle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAlle.Click
         ' Every control in gbSelect must be a CheckBox, because the typed loop variable casts each
         ' one.
         For Each chk As CheckBox In gbSelect.Controls
@@ -326,13 +326,13 @@ Partial Public Class FrmMikroskopieDatenbank
         Next
     End Sub
 
-    Private Sub btnKeine_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnKeine_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnKeine.Click
         For Each chk As CheckBox In gbSelect.Controls
             chk.Checked = False
         Next
     End Sub
 
-    Private Sub btmFertig_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btmFertig_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btmFertig.Click
         Dim Erfolgreich As Boolean = True
         SelectTeil = CreateSelectString()
         If SelectTeil = "" Then
@@ -505,7 +505,7 @@ Partial Public Class FrmMikroskopieDatenbank
     ''' <summary>
     ''' Choosing CSV also selects UTF-8, so umlauts survive the export.
     ''' </summary>
-    Private Sub rbCSV_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rbCSV_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbCSV.CheckedChanged
         If rbCSV.Checked Then
             rbUtf8.Checked = True
         End If
@@ -528,7 +528,7 @@ Partial Public Class FrmMikroskopieDatenbank
         GetMax()
     End Sub
 
-    Private Sub btnLinkDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnLinkDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLinkDelete.Click
         btnLinkDelete.Enabled = False
         If Not IsNothing(lvLinkListe.SelectedItems) Then
             If lvLinkListe.SelectedItems.Count = 1 Then
@@ -546,7 +546,7 @@ Partial Public Class FrmMikroskopieDatenbank
         btnLinkDelete.Enabled = True
     End Sub
 
-    Private Sub btnLinkNew_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnLinkNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLinkNew.Click
         LinkEditorLeer()
         gpxLinkEditor.Enabled = True
         btnLinkSave.Enabled = True
@@ -609,7 +609,7 @@ Partial Public Class FrmMikroskopieDatenbank
         End If
     End Sub
 
-    Private Sub lvLinkListe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lvLinkListe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvLinkListe.Click
         btnLinkBearbeiten.Enabled = False
         btnLinkDelete.Enabled = False
         If Not IsNothing(lvLinkListe.SelectedItems) Then
@@ -623,7 +623,7 @@ Partial Public Class FrmMikroskopieDatenbank
             End If
         End If
     End Sub
-    Private Sub lvLinkListe_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lvLinkListe_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvLinkListe.DoubleClick
         Linkstart()
     End Sub
     Private Sub LinkEditorLeer()
