@@ -7,13 +7,13 @@ Public Class CFrmMulilingForm
 
     Private Sub btmSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btmSave.Click
         ok = True
-        ' Hiding a modal form ends ShowDialog without disposing it, so StarteForm resumes and
-        ' returns ok.
-        Me.Visible = False
+        ' A DialogResult ends ShowDialog without disposing the form (and, unlike hiding it, lets
+        ' Mono enable the main window again), so StarteForm resumes and returns ok.
+        Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub btmClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btmClose.Click
-        Me.Visible = False
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
 
     Friend Function StarteForm(ByVal GText As String, ByVal EText As String, ByVal mText As String, ByVal Tid As Integer, ByVal LabelName As String) As Boolean

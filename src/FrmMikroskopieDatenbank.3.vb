@@ -33,7 +33,8 @@ Partial Public Class FrmMikroskopieDatenbank
         FolderBrowserDialog1.Description = Texte(0)
         FolderBrowserDialog1.SelectedPath = StartPath
         If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            StartPath = FolderBrowserDialog1.SelectedPath
+            ' Pfade des Dialogs mit "\" wie im übrigen Programm
+            StartPath = FolderBrowserDialog1.SelectedPath.Replace(IO.Path.DirectorySeparatorChar, "\"c)
             If pp.PicturesIntern = True Then
 
                 ' "\PICTURES" is 9 characters long. The part after it becomes a path relative to
@@ -477,7 +478,7 @@ Partial Public Class FrmMikroskopieDatenbank
             Dim process As New System.Diagnostics.Process()
             ' Given a file name alone, Process.Start opens the picture in the program that Windows
             ' associates with its type.
-            process.StartInfo.FileName = Name
+            process.StartInfo.FileName = IO.Path.GetFullPath(Name)
             process.Start()
             ' Dispose releases only this Process object, and the started program keeps running.
             ' Errors are ignored without a message.
@@ -697,6 +698,7 @@ Partial Public Class FrmMikroskopieDatenbank
             Dim pos As Integer = -1
             Dim filename As String
             For Each filepathname As String In OpenFileDialog1.FileNames
+                filepathname = filepathname.Replace(IO.Path.DirectorySeparatorChar, "\"c)
                 ' Splits at the last backslash, so "D:\x\a.jpg" gives folder "D:\x" and name
                 ' "a.jpg".
                 pos = filepathname.LastIndexOf("\")

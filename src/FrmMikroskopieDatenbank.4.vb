@@ -51,6 +51,7 @@ Partial Public Class FrmMikroskopieDatenbank
             Dim newBild As cBild
             Dim Pos As Integer
             For Each Name As String In OpenFileDialog1.FileNames
+                Name = Name.Replace(IO.Path.DirectorySeparatorChar, "\"c)
                 index = Name.LastIndexOf("\")
                 ListBoxBilder.Items.Add(Name.Substring(index + 1))
 

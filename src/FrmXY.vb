@@ -11,7 +11,7 @@ Public Class FrmXY
         NumericUpDown2.Value = BB.Y
         tbxKamera.Text = BB.Kamera
         tbxObjektiv.Text = BB.Objektiv
-        ' Returns once a button hides the form. OK tells the caller whether the values were taken.
+        ' Returns once a button sets the DialogResult. OK tells the caller whether the values were taken.
         Me.ShowDialog()
         Return OK
     End Function
@@ -27,11 +27,11 @@ Public Class FrmXY
         BB.Kamera = tbxKamera.Text
         BB.Objektiv = tbxObjektiv.Text
         OK = True
-        Me.Hide()
+        Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub btnAbbruch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAbbruch.Click
         OK = False
-        Me.Hide()
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
 End Class

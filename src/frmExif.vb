@@ -36,7 +36,7 @@ Public Class frmExif
             lvProp.Items.Clear()
 
             ' FromFile keeps the file locked until the Dispose below.
-            Dim myImage As Image = Image.FromFile(DateiName)
+            Dim myImage As Image = Image.FromFile(IO.Path.GetFullPath(DateiName))
 
             ' Extract the property item values.
             Dim Ascii As Encoding
