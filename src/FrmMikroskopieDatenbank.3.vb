@@ -479,6 +479,8 @@ Partial Public Class FrmMikroskopieDatenbank
             ' Given a file name alone, Process.Start opens the picture in the program that Windows
             ' associates with its type.
             process.StartInfo.FileName = IO.Path.GetFullPath(Name)
+            ' Mono unter Linux öffnet Dateien nur über xdg-open mit dem zugeordneten Programm
+            If Environment.OSVersion.Platform = PlatformID.Unix Then process.StartInfo = New ProcessStartInfo("xdg-open", """" & process.StartInfo.FileName & """")
             process.Start()
             ' Dispose releases only this Process object, and the started program keeps running.
             ' Errors are ignored without a message.

@@ -673,6 +673,8 @@ Partial Public Class FrmMikroskopieDatenbank
                             ' associated program. Dispose only releases the handle; the started
                             ' program keeps running.
                             ProzessLink.StartInfo.FileName = Link
+                            ' Mono unter Linux öffnet Links nur über xdg-open mit dem zugeordneten Programm
+                            If Environment.OSVersion.Platform = PlatformID.Unix Then ProzessLink.StartInfo = New ProcessStartInfo("xdg-open", """" & Link & """")
                             ProzessLink.Start()
                             ProzessLink.Dispose()
                         End If
