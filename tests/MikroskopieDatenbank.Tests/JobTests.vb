@@ -4,21 +4,440 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job01_StartOeffnetLetztenDatensatzUndFensterlage()
-        Neu("[Setings]" & vbCrLf & "Lastobjekt=7" & vbCrLf & "[Window]" & vbCrLf & "Top=10" & vbCrLf & "Left=20" & vbCrLf & "Height=600" & vbCrLf & "Width=900" & vbCrLf & "[Tab]" & vbCrLf & "SelectedIndex=4" & vbCrLf)
-        Using Con As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Ordner & "MikrosDB.mdb")
-            Con.Open()
-            Dim Cmd As New Mono.Data.Sqlite.SqliteCommand("INSERT INTO Objekte (ObjektNr, ObjektBezeichnung, Datum) VALUES ('7', 'Lunge', '2026-01-02 00:00:00'), ('9', 'Leber', '2026-01-03 00:00:00');", Con)
-            Cmd.ExecuteNonQuery()
-        End Using
-        Dim F As New FrmMikroskopieDatenbank
-        F.Show()
-        Application.DoEvents()
-        Assert.Equal("7", F.tbxObjektNr.Text)
+        Dim F = Fenster("[Setings]|Lastobjekt=7|[Window]|Top=10|Left=20|Height=600|Width=900|[Tab]|SelectedIndex=4|[ListViewColumn]|Datum=77", Objekt("7", "Lunge"), Objekt("9", "Leber"), "INSERT INTO Schnitttext (Schnitttext) VALUES ('Quer');")
         Assert.Equal("Lunge", F.tbxBezeichnung.Text)
         Assert.Equal(900, F.Width)
         Assert.Equal(4, F.TabControl1.SelectedIndex)
-        Assert.Equal(5, F.cbSchnitt.Items.Count + F.cbFelder.Items.Count - 6)
+        Assert.Equal(77, F.ListView1.Columns(1).Width)
+        Assert.Equal("Quer", F.cbSchnitt.Items(1))
+        Assert.Equal(10, F.cbFelder.Items.Count)
         Assert.True(Directory.Exists(Ordner & "PICTURES"))
+        F.Close()
+        ' ohne Lastobjekt die höchste Nummer
+        File.Delete(IniDatei)
+        F = Oeffne()
+        Assert.Equal("9", F.tbxObjektNr.Text)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job02_ZweiteKopieStartetNicht()
+        Neu(Nothing)
+        Dim Start As New ProcessStartInfo(Ordner & "MikroskopieDatenbank", "MikroskopieDatenbank.exe") With {.WorkingDirectory = Ordner, .UseShellExecute = False}
+        Dim Erste As Process = Process.Start(Start)
+        Dim Zweite As Process = Nothing
+        Try
+            Threading.Thread.Sleep(6000)
+            Zweite = Process.Start(Start)
+            Assert.True(Zweite.WaitForExit(30000))
+            Assert.False(Erste.HasExited)
+        Finally
+            For Each P As Process In New Process() {Erste, Zweite}
+                If P IsNot Nothing AndAlso Not P.HasExited Then P.Kill()
+            Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Job03_FehlendeDatenbankMeldetUndSchliesst()
+        Neu(Nothing)
+        File.Delete(Ordner & "MikrosDB.mdb")
+        Dim Titel As String = ""
+        Antworte(Sub(D)
+                     Titel = D.Text
+                     Klicke(D, "OK")
+                 End Sub)
+        Dim F As New FrmMikroskopieDatenbank
+        F.Show()
+        Application.DoEvents()
+        Assert.Equal("Fehlermeldung", Titel)
+        Assert.True(F.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub Job04_BlaetternAufDatensatzUndLinks()
+        Dim F = Fenster(Nothing, Objekt("1", "A"), Objekt("2", "B"), Objekt("3", "C"))
+        Assert.Equal("3", F.tbxObjektNr.Text)
+        F.btnPos1.PerformClick()
+        Assert.Equal("A", F.tbxBezeichnung.Text)
+        F.btnNext.PerformClick()
+        Assert.Equal("2", F.tbxObjektNr.Text)
+        F.btnEnd.PerformClick()
+        F.btnLast.PerformClick()
+        Assert.Equal("2", F.tbxObjektNr.Text)
+        F.TabControl1.SelectedTab = F.tpLinkliste
+        F.btnJinkPos1.PerformClick()
+        F.btnLinkNext.PerformClick()
+        F.btnLinkNext.PerformClick()
+        F.btnLinkLast.PerformClick()
+        Assert.EndsWith(" 2", F.lblObjektInfo.Text)
+        F.btnLinkEnd.PerformClick()
+        Assert.Equal("3", F.tbxObjektNr.Text)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job05_NeuerDatensatzMitNummerImFormatJJMM()
+        Dim F = Fenster(Nothing)
+        F.btnNew.PerformClick()
+        F.tbxBezeichnung.Text = "Lunge"
+        F.tbxSchnitt.Text = "Quer"
+        F.btnSave.PerformClick()
+        Assert.Equal(Now.ToString("yyMM") & "0001", F.tbxObjektNr.Text)
+        Assert.Equal("Lunge", Abfrage("SELECT ObjektBezeichnung FROM Objekte;"))
+        Assert.Contains("Quer", F.cbSchnitt.Items.Cast(Of String))
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job06_KopieAlsNeuerDatensatz()
+        Dim F = Fenster("[Nummernkreis]|Nummer=0", Objekt("1", "Lunge"))
+        F.btnNeuCopy.PerformClick()
+        Assert.Equal("", F.tbxObjektNr.Text)
+        F.btnSave.PerformClick()
+        Assert.Equal("2", F.tbxObjektNr.Text)
+        Assert.Equal("2", Abfrage("SELECT COUNT(*) FROM Objekte WHERE ObjektBezeichnung = 'Lunge';"))
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job07_LoeschenNachBestaetigung()
+        Dim F = Fenster(Nothing, Objekt("1", "Lunge"))
+        Antworte(Sub(D) Klicke(D, "Yes"))
+        F.btnDelete.PerformClick()
+        Assert.Equal("0", Abfrage("SELECT COUNT(*) FROM Objekte;"))
+        Assert.Equal("", F.tbxBezeichnung.Text)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job08_GespeicherterTextAusDerListe()
+        Dim F = Fenster(Nothing, "INSERT INTO Fixiertext (Fixiertext) VALUES ('Formalin'), ('Alkohol');")
+        F.cbFixierung.SelectedIndex = 2
+        Assert.Equal("Alkohol", F.tbxFixierung.Text)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job09_BilderordnerWaehlenUndZaehlen()
+        Dim Pfad As String = Bilder("Lunge", 3)
+        File.WriteAllText(Pfad & "notiz.txt", "")
+        Dim F = Fenster("[Pictures]|Intern=1", Objekt("1", "Lunge"), Objekt("2", "Leber", Pfad:="/nicht/da"))
+        Antworte(Sub(D)
+                     F.FolderBrowserDialog1.SelectedPath = Pfad.TrimEnd("/"c)
+                     Klicke(D, "OK")
+                 End Sub)
+        F.btnPfadsuche.PerformClick()
+        Assert.Equal("\\Lunge", F.tbxPicturePfad.Text)
+        Assert.EndsWith(vbNewLine & "3", F.lblAnzbilder.Text)
+        Assert.Equal(Color.Black, F.tbxPicturePfad.ForeColor)
+        F.btnEnd.PerformClick()
+        Assert.Equal(Color.Red, F.tbxPicturePfad.ForeColor)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job10_BilderEinzelnAuswaehlen()
+        Dim Pfad As String = Bilder("Lunge", 2)
+        Dim Anders As String = Bilder("Leber", 1)
+        Dim F = Fenster(Nothing, Objekt("1", "Lunge"))
+        F.cbxEinzelbilder.Checked = True
+        Antworte(Sub(D) Datei(D, Pfad & "bild2.jpg", "Open"))
+        F.btnBildAdd.PerformClick()
+        Dim Meldung As String = ""
+        Antworte(Sub(D)
+                     Antworte(Sub(M)
+                                  Meldung = M.Text
+                                  Klicke(M, "OK")
+                              End Sub)
+                     Datei(D, Anders & "bild1.jpg", "Open")
+                 End Sub)
+        F.btnBildAdd.PerformClick()
+        Assert.Equal("Warnung", Meldung)
+        Assert.Equal(New Object() {"bild2.jpg"}, F.ListBoxBilder.Items.Cast(Of Object).ToArray())
+        Antworte(Sub(D) Klicke(D, "Yes"))
+        F.btnSave.PerformClick()
+        Assert.Equal("bild2.jpg", Abfrage("SELECT Picture FROM Pictures;"))
+        Antworte(Sub(D) Datei(D, Anders & "bild1.jpg", "Open"))
+        F.btnBildListNew.PerformClick()
+        Assert.Equal("bild1.jpg", F.ListBoxBilder.Items(0))
+        Assert.Equal(Anders.TrimEnd("/"c).Replace("/", "\"), F.tbxPicturePfad.Text)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job11_VorschaubilderZeigenUndBlaettern()
+        Dim Pfad As String = Bilder("Lunge", 6)
+        Dim F = Fenster(Nothing, Objekt("1", "Lunge", Pfad:=Pfad), Objekt("2", "Lunge", Pfad:=Pfad, Sofort:=1))
+        Assert.NotNull(F.PictureBox1.Image)
+        F.btnPos1.PerformClick()
+        Assert.Null(F.PictureBox1.Image)
+        F.btnBilder.PerformClick()
+        Dim Erstes As String = F.lblP1.Text
+        Assert.StartsWith("bild", Erstes)
+        F.btnRunter.PerformClick()
+        Assert.NotEqual(Erstes, F.lblP1.Text)
+        Assert.NotNull(F.PictureBox4.Image)
+        F.btnRauf.PerformClick()
+        Assert.Equal(Erstes, F.lblP1.Text)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job12_BildImZugeordnetenProgrammOeffnen()
+        Dim Pfad As String = Bilder("Lunge", 1)
+        Dim F = Fenster(Nothing, Objekt("1", "Lunge", Pfad:=Pfad, Sofort:=1))
+        Ereignis(F.PictureBox1, "OnDoubleClick", EventArgs.Empty)
+        Assert.True(Warte(Function() File.Exists(Geoeffnet)))
+        Assert.Equal(Pfad & "bild1.jpg", File.ReadAllText(Geoeffnet).Trim())
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job13_ExifDatenZeigen()
+        Dim Pfad As String = Bilder("Lunge", 1)
+        Dim F = Fenster(Nothing, Objekt("1", "Lunge", Pfad:=Pfad, Sofort:=1))
+        Dim Werte As New List(Of String)
+        Antworte(Sub(D)
+                     For Each Zeile As ListViewItem In Alle(Of ListView)(D)(0).Items
+                         Werte.Add(Zeile.Text & "=" & Zeile.SubItems(1).Text)
+                     Next
+                     Klicke(D, "Beenden")
+                 End Sub)
+        Ereignis(F.PictureBox1, "OnMouseUp", Rechtsklick())
+        Assert.Equal(New String() {"Height=240", "Width=320"}, Werte.ToArray())
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job14_KoordinatenKameraObjektivEinesBildes()
+        Dim Pfad As String = Bilder("Lunge", 1)
+        Dim F = Fenster(Nothing, Objekt("1", "Lunge", Pfad:=Pfad, Einzeln:=1, Sofort:=1), "INSERT INTO Pictures (ObjektID, Picture) VALUES (1, 'bild1.jpg');")
+        Antworte(Sub(D)
+                     Dim XY As FrmXY = CType(D, FrmXY)
+                     XY.NumericUpDown1.Value = 12
+                     XY.NumericUpDown2.Value = 34
+                     XY.tbxKamera.Text = "Cam"
+                     XY.tbxObjektiv.Text = "40x"
+                     XY.btnOK.PerformClick()
+                 End Sub)
+        Ereignis(F.lblP1, "OnMouseUp", Rechtsklick())
+        Assert.StartsWith("X: 12 Y: 34", F.lblP1.Text)
+        Antworte(Sub(D) Klicke(D, "Yes"))
+        F.btnSave.PerformClick()
+        Assert.Equal("12|34|40x|Cam", Abfrage("SELECT X || '|' || Y || '|' || Objektiv || '|' || Kamera FROM Pictures;"))
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job15_BildschirmfotoDrucken()
+        Dim Ablage As String = Environment.GetEnvironmentVariable("HOME") & "/PDF"
+        Directory.CreateDirectory(Ablage)
+        Dim Vorher As Integer = Directory.GetFiles(Ablage).Length
+        Dim F = Fenster(Nothing, Objekt("1", "Lunge"))
+        F.btnPrint.PerformClick()
+        Assert.True(F.btnSave.Visible)
+        Assert.True(Warte(Function() Directory.GetFiles(Ablage).Length > Vorher, 30))
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job16_LinksEinesDatensatzes()
+        Dim F = Fenster(Nothing, Objekt("1", "Lunge"))
+        F.TabControl1.SelectedTab = F.tpLinkliste
+        F.btnLinkNew.PerformClick()
+        F.btnLinkSave.PerformClick()
+        Assert.Equal("NO LINK", F.ErrorProvider1.GetError(F.zbxLink))
+        F.cbLinkGruppen.Text = "Atlas"
+        F.tbxLinkBemerkung.Text = "Histologie"
+        F.zbxLink.Text = "https://example.org/lunge"
+        F.btnLinkSave.PerformClick()
+        Assert.Equal("Atlas", F.lvLinkListe.Items(0).Group.Header)
+        Assert.Contains("Atlas", F.cbLinkGruppen.Items.Cast(Of String))
+        F.lvLinkListe.Items(0).Selected = True
+        Ereignis(F.lvLinkListe, "OnClick", EventArgs.Empty)
+        F.btnLinkBearbeiten.PerformClick()
+        F.zbxLink.Text = "https://example.org/pulmo"
+        F.btnLinkSave.PerformClick()
+        Assert.Equal("https://example.org/pulmo", Abfrage("SELECT LinkText FROM LinkList;"))
+        F.lvLinkListe.Items(0).Selected = True
+        Ereignis(F.lvLinkListe, "OnDoubleClick", EventArgs.Empty)
+        Assert.True(Warte(Function() File.Exists(Geoeffnet)))
+        Assert.Equal("https://example.org/pulmo", File.ReadAllText(Geoeffnet).Trim())
+        F.lvLinkListe.Items(0).Selected = True
+        F.btnLinkDelete.PerformClick()
+        Assert.Equal(0, F.lvLinkListe.Items.Count)
+        Assert.Equal("0", Abfrage("SELECT COUNT(*) FROM LinkList;"))
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job17_ListeNachZeitraumSortierenOeffnen()
+        Dim F = Fenster(Nothing, Objekt("1", "Monat"), Objekt("2", "Jahr", Now.ToString("yyyy-01-01 00:00:00")), Objekt("3", "Alt", "2001-05-05 00:00:00"))
+        If Now.Month = 1 Then Return
+        F.TabControl1.SelectedTab = F.TabPage2
+        Assert.Equal(1, F.ListView1.Items.Count)
+        F.rbJahr.Checked = True
+        Assert.Equal(2, F.ListView1.Items.Count)
+        F.rbAlle.Checked = True
+        Assert.Equal(3, F.ListView1.Items.Count)
+        Ereignis(F.ListView1, "OnColumnClick", New ColumnClickEventArgs(2))
+        Assert.Equal("Alt", F.ListView1.Items(0).SubItems(2).Text)
+        F.ListView1.Items(2).Selected = True
+        Ereignis(F.ListView1, "OnDoubleClick", EventArgs.Empty)
+        Assert.Same(F.TabPage1, F.TabControl1.SelectedTab)
+        Assert.Equal("1", F.tbxObjektNr.Text)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job18_SucheUndGespeicherteSuchparameter()
+        Dim F = Fenster("[ListSelect]|Select=2", Objekt("1", "Lunge"), Objekt("2", "Leber"), Objekt("3", "Niere"))
+        F.TabControl1.SelectedTab = F.TabPage2
+        F.cbFelder.SelectedIndex = 1
+        F.tbxSuchtext.Text = "Le"
+        Ereignis(F.tbxSuchtext, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
+        Assert.Equal(1, F.ListView1.Items.Count)
+        F.cbFelder.SelectedIndex = 9
+        F.tbxSuchtext.Text = "L"
+        F.cbxSucheSpeichern.Checked = True
+        F.btnSuche.PerformClick()
+        Assert.Equal(2, F.ListView1.Items.Count)
+        F.Close()
+        F = Oeffne()
+        Assert.Equal("L", F.tbxSuchtext.Text)
+        Assert.Equal(9, F.cbFelder.SelectedIndex)
+        F.TabControl1.SelectedTab = F.TabPage2
+        Assert.Equal(2, F.ListView1.Items.Count)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job19_ExportAlsCsv()
+        Dim F = Fenster(Nothing, Objekt("1", "Lunge; Mensch"), Objekt("2", "Leber ""alt"""))
+        F.TabControl1.SelectedTab = F.tpExport
+        F.btnKeine.PerformClick()
+        F.btmFertig.PerformClick()
+        Assert.Equal("Es sind keine Felder ausgewählt!", F.ErrorProvider1.GetError(F.gbSelect).Trim())
+        F.btnAlle.PerformClick()
+        F.CheckBox102.Checked = False
+        F.rbCSV.Checked = True
+        File.Delete(Ordner & "export.csv")
+        Antworte(Sub(D) Datei(D, Ordner & "export.csv", "Save"))
+        F.btmFertig.PerformClick()
+        Dim Zeilen As String() = File.ReadAllLines(Ordner & "export.csv", Text.Encoding.UTF8)
+        Assert.Equal(3, Zeilen.Length)
+        Assert.StartsWith("""Nummer"";""Bezeichnung"";""Latein""", Zeilen(0))
+        Assert.StartsWith("""1"";""Lunge  Mensch"";""""", Zeilen(1))
+        Assert.StartsWith("""2"";""Leber alt""", Zeilen(2))
+        Assert.Equal(Color.Green, F.lblEndText.ForeColor)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job20_NummernkreisUndBilderordnerInMikroIni()
+        Dim F = Fenster(Nothing)
+        F.TabControl1.SelectedTab = F.TabPage3
+        F.rbFrei.Checked = True
+        F.cbxBilderOrdner.Checked = True
+        Assert.Equal(2, StartModul.pp.Nummernkreis)
+        F.Close()
+        F = Oeffne()
+        Assert.True(F.rbFrei.Checked)
+        Assert.True(F.cbxBilderOrdner.Checked)
+        F.rbLdNum.Checked = True
+        Assert.Equal(0, StartModul.Fl.INIGetInt(IniDatei, "Nummernkreis", "Nummer"))
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job21_TextlistenPflegen()
+        Dim F = Fenster(Nothing, "INSERT INTO Färbetext (FärbeText) VALUES ('HE'), ('Giemsa');")
+        F.TabControl1.SelectedTab = F.TabPage3
+        F.btnfärben.PerformClick()
+        Assert.Equal(2, F.lvTexte.Items.Count)
+        F.lvTexte.Items(1).Selected = True
+        Ereignis(F.lvTexte, "OnClick", EventArgs.Empty)
+        Assert.Equal("Giemsa", F.tbxTexte.Text)
+        F.tbxTexte.Text = "PAS"
+        F.btnTextSave.PerformClick()
+        F.lvTexte.Items(0).Selected = True
+        Ereignis(F.lvTexte, "OnClick", EventArgs.Empty)
+        F.btnNeuerText.PerformClick()
+        F.tbxTexte.Text = "Sudan"
+        F.btnTextSave.PerformClick()
+        F.lvTexte.Items(0).Selected = True
+        Ereignis(F.lvTexte, "OnClick", EventArgs.Empty)
+        F.btnTextdelete.PerformClick()
+        Assert.Equal(New String() {"PAS", "Sudan"}, F.lvTexte.Items.Cast(Of ListViewItem).Select(Function(I) I.Text).ToArray())
+        F.btnSchnitt.PerformClick()
+        Assert.Equal(0, F.lvTexte.Items.Count)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job22_SpracheWaehlenUndUebersetzen()
+        Dim F = Fenster(Nothing)
+        F.TabControl1.SelectedTab = F.TabPage4
+        F.cbSprache.SelectedItem = "Englisch"
+        Assert.Equal(1, StartModul.Fl.INIGetInt(IniDatei, "Sprache", "Sprachnummer"))
+        F.Close()
+        F = Oeffne()
+        F.Close()
+        Ausfuehren("MikroSystem", "UPDATE Multiling SET T1 = 'Title' WHERE T0 = 'Bezeichnung';")
+        F = Oeffne()
+        Assert.Equal("Title", F.Label2.Text)
+        Assert.Equal("Datum", F.Label3.Text)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job23_TextUebersetzenMitAltStrgL()
+        Dim F = Fenster("[Sprache]|Sprachnummer=1")
+        Cursor.Position = F.Label2.PointToScreen(New Point(F.Label2.Width \ 2, F.Label2.Height \ 2))
+        Application.DoEvents()
+        Antworte(Sub(D)
+                     CType(D, CFrmMulilingForm).txtMultiling.Text = "Title"
+                     Klicke(D, "Save")
+                 End Sub)
+        Ereignis(F, "OnKeyDown", New KeyEventArgs(Keys.L Or Keys.Alt Or Keys.Control))
+        Assert.Equal("Title", F.Label2.Text)
+        Assert.True(F.Enabled)
+        Assert.Equal("Title", StartModul.pp.ConSys.ExecuteSCString("SELECT T1 FROM Multiling WHERE T0 = 'Bezeichnung';"))
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job24_SchliessenSchreibtMikroIni()
+        Dim F = Fenster(Nothing, Objekt("5", "Lunge"))
+        F.TabControl1.SelectedTab = F.TabPage2
+        F.rbJahr.Checked = True
+        F.cbxSucheSpeichern.Checked = True
+        F.tbxSuchtext.Text = "Lu"
+        F.ListView1.Columns(0).Width = 66
+        F.TabControl1.SelectedIndex = 3
+        F.Width = 950
+        F.Close()
+        With StartModul.Fl
+            Assert.Equal("5", .INIGetValue(IniDatei, "Setings", "Lastobjekt"))
+            Assert.Equal(1, .INIGetInt(IniDatei, "ListSelect", "Select"))
+            Assert.Equal("Lu", .INIGetValue(IniDatei, "Search", "Text"))
+            Assert.Equal(950, .INIGetInt(IniDatei, "Window", "Width"))
+            Assert.Equal(66, .INIGetInt(IniDatei, "ListViewColumn", "Nummer"))
+            Assert.Equal(3, .INIGetInt(IniDatei, "Tab", "SelectedIndex"))
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub Job25_FensterGroesseSkaliertSteuerelemente()
+        Dim F = Fenster(Nothing)
+        Dim Links As Integer = F.btnSave.Left
+        Dim Schrift As Single = F.btnSave.Font.Size
+        F.Width = F.Width * 2
+        F.Height = F.Height * 2
+        Application.DoEvents()
+        Assert.InRange(F.btnSave.Left, Links * 2 - 4, Links * 2 + 4)
+        Assert.InRange(F.btnSave.Font.Size, Schrift * 1.9, Schrift * 2.1)
         F.Close()
     End Sub
 
