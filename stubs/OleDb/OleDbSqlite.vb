@@ -118,24 +118,23 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Function ExecuteReader() As OleDbDataReader
-            Try
-                Return New OleDbDataReader(SqliteBefehl().ExecuteReader())
-            Catch ex As SqliteException
-                Throw New OleDbException(ex.Message)
-            End Try
+            Return Ausfuehren(Function(Cmd) New OleDbDataReader(Cmd.ExecuteReader()))
         End Function
 
         Public Function ExecuteNonQuery() As Integer
-            Try
-                Return SqliteBefehl().ExecuteNonQuery()
-            Catch ex As SqliteException
-                Throw New OleDbException(ex.Message)
-            End Try
+            Return Ausfuehren(Function(Cmd) Cmd.ExecuteNonQuery())
         End Function
 
         Public Function ExecuteScalar() As Object
+            Return Ausfuehren(Function(Cmd) Cmd.ExecuteScalar())
+        End Function
+
+        ''' <summary>
+        ''' SQLite's errors come out as OleDbException, as Jet's do.
+        ''' </summary>
+        Private Function Ausfuehren(Of T)(ByVal Aufruf As Func(Of SqliteCommand, T)) As T
             Try
-                Return SqliteBefehl().ExecuteScalar()
+                Return Aufruf(SqliteBefehl())
             Catch ex As SqliteException
                 Throw New OleDbException(ex.Message)
             End Try
