@@ -20,8 +20,24 @@ Friend Module Testumgebung
         Environment.SetEnvironmentVariable("PATH", Ordner & "bin:" & Environment.GetEnvironmentVariable("PATH"))
     End Sub
 
+    Private Wachhund As Timer
+    Private Offen As Form
+
     ''' <summary>Frische Datenbanken, dazu die SQL-Befehle auf MikrosDB, und die Mikro.ini.</summary>
     Friend Sub Neu(ByVal Ini As String, ByVal ParamArray Sql As String())
+        ' Ein Dialog, den der Test nicht beantwortet, wird nach zwei Runden abgebrochen: der Test
+        ' scheitert dann, statt zu hängen.
+        If Wachhund IsNot Nothing Then Wachhund.Dispose()
+        Wachhund = New Timer With {.Interval = 10000}
+        AddHandler Wachhund.Tick, Sub()
+                                      Dim Dialog As Form = Nothing
+                                      For Each F As Form In Application.OpenForms
+                                          If F.Modal Then Dialog = F
+                                      Next
+                                      If Dialog IsNot Nothing AndAlso Dialog Is Offen Then Dialog.DialogResult = DialogResult.Cancel
+                                      Offen = Dialog
+                                  End Sub
+        Wachhund.Start()
         If StartModul.pp IsNot Nothing Then
             If StartModul.pp.ConDB IsNot Nothing Then StartModul.pp.ConDB.CloseConnection()
             If StartModul.pp.ConSys IsNot Nothing Then StartModul.pp.ConSys.CloseConnection()
