@@ -257,6 +257,8 @@ Partial Public Class FrmMikroskopieDatenbank
 
     Private Sub FrmMikroskopieDatenbank_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
+        ' A copy that Initialisierung refused has no pp and leaves Mikro.ini alone.
+        If IsNothing(pp) Then Exit Sub
         If rbMonat.Checked Then
             PubListselect = 0
         ElseIf rbJahr.Checked Then

@@ -22,7 +22,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job02_ZweiteKopieStartetNicht()
-        Neu(Nothing)
+        Neu("[Setings]|Lastobjekt=7", Objekt("7", "Lunge"))
         Dim Start As New ProcessStartInfo(Ordner & "MikroskopieDatenbank", "MikroskopieDatenbank.exe") With {.WorkingDirectory = Ordner, .UseShellExecute = False}
         Dim Erste As Process = Process.Start(Start)
         Dim Zweite As Process = Nothing
@@ -30,6 +30,8 @@ Public Class JobTests
             Threading.Thread.Sleep(6000)
             Zweite = Process.Start(Start)
             Assert.True(Zweite.WaitForExit(30000))
+            Assert.Equal(0, Zweite.ExitCode)
+            Assert.Equal("7", StartModul.Fl.INIGetValue(IniDatei, "Setings", "Lastobjekt"))
             Assert.False(Erste.HasExited)
         Finally
             For Each P As Process In New Process() {Erste, Zweite}
