@@ -68,6 +68,7 @@ Partial Public Class FrmMikroskopieDatenbank
             ' Both a positive width and a positive height are required. Otherwise all four stored
             ' values, Top and Left included, are ignored and the designer bounds stay.
             If screenW > 0 And screenH > 0 Then
+                Me.StartPosition = FormStartPosition.Manual
                 Me.Top = screenCnt
                 Me.Left = screenL
                 Me.Height = screenH

@@ -7,6 +7,7 @@ Public Class JobTests
         Dim F = Fenster("[Setings]|Lastobjekt=7|[Window]|Top=10|Left=20|Height=600|Width=900|[Tab]|SelectedIndex=4|[ListViewColumn]|Datum=77", Objekt("7", "Lunge"), Objekt("9", "Leber"), "INSERT INTO Schnitttext (Schnitttext) VALUES ('Quer');")
         Assert.Equal("Lunge", F.tbxBezeichnung.Text)
         Assert.Equal(900, F.Width)
+        Assert.Equal(New Point(20, 10), F.Location)
         Assert.Equal(4, F.TabControl1.SelectedIndex)
         Assert.Equal(77, F.ListView1.Columns(1).Width)
         Assert.Equal("Quer", F.cbSchnitt.Items(1))
