@@ -253,7 +253,7 @@ Partial Public Class FrmMikroskopieDatenbank
     End Sub
 
     Private Function CRLVRaus(ByVal T As String) As String
-        Dim S As String = T.Replace(vbCrLf, " ")
+        Dim S As String = T.Replace(vbCrLf, " ").Replace(vbLf, " ")
         Return S
     End Function
 
@@ -461,9 +461,9 @@ Partial Public Class FrmMikroskopieDatenbank
                 If i Mod 100 = 0 Then SWriter.Flush() 'Sofort speichern
                 For Spalte = 0 To j
                     tmpString = pp.ConDB.GetValue(Spalte, OEDR)
-                    ' Only CR LF pairs are replaced; a lone LF stays in the value.
+                    ' CR LF pairs are replaced, and the lone LF that the text boxes write under Mono.
                     If cbUmruch.Checked Then
-                        tmpString = tmpString.Replace(vbCrLf, " ")
+                        tmpString = tmpString.Replace(vbCrLf, " ").Replace(vbLf, " ")
                     End If
 
                     If Raute <> "" Then

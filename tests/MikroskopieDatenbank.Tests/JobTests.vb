@@ -276,10 +276,11 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job17_ListeNachZeitraumSortierenOeffnen()
-        Dim F = Fenster(Nothing, Objekt("1", "Monat"), Objekt("2", "Jahr", Now.ToString("yyyy-01-01 00:00:00")), Objekt("3", "Alt", "2001-05-05 00:00:00"))
+        Dim F = Fenster(Nothing, Objekt("1", "Monat"), Objekt("2", "Jahr", Now.ToString("yyyy-01-01 00:00:00")), Objekt("3", "Alt", "2001-05-05 00:00:00"), "UPDATE Objekte SET Bemerkung = 'a' || char(10) || 'b';")
         If Now.Month = 1 Then Return
         F.TabControl1.SelectedTab = F.TabPage2
         Assert.Equal(1, F.ListView1.Items.Count)
+        Assert.Equal("a b", F.ListView1.Items(0).SubItems(9).Text)
         F.rbJahr.Checked = True
         Assert.Equal(2, F.ListView1.Items.Count)
         F.rbAlle.Checked = True

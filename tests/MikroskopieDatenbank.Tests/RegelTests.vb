@@ -167,7 +167,7 @@ Public Class RegelTests
 
     <Fact>
     Public Sub Export_TextAsciiOhneKopfOhneUmbruch()
-        Dim F = Fenster(Nothing, Objekt("1", "Größe"), "UPDATE Objekte SET Bemerkung = 'a' || char(13) || char(10) || 'b';")
+        Dim F = Fenster(Nothing, Objekt("1", "Größe"), "UPDATE Objekte SET Bemerkung = 'a' || char(13) || char(10) || 'b' || char(10) || 'c';")
         F.TabControl1.SelectedTab = F.tpExport
         F.btnKeine.PerformClick()
         F.CheckBox101.Checked = True
@@ -180,7 +180,7 @@ Public Class RegelTests
         File.Delete(Ordner & "export.txt")
         Antworte(Sub(D) Datei(D, Ordner & "export.txt", "Save"))
         F.btmFertig.PerformClick()
-        Assert.Equal("1" & vbTab & "Gr??e" & vbTab & "a b" & vbCrLf, File.ReadAllText(Ordner & "export.txt"))
+        Assert.Equal("1" & vbTab & "Gr??e" & vbTab & "a b c" & vbCrLf, File.ReadAllText(Ordner & "export.txt"))
         F.Close()
     End Sub
 
