@@ -220,6 +220,7 @@ Partial Public Class FrmMikroskopieDatenbank
                 Sb.Append(pp.ConDB.ImplantSQL(" OR Färbung Like {$}", Suchtext & "%"))
                 Sb.Append(pp.ConDB.ImplantSQL(" OR Eideckung Like {$}", Suchtext & "%"))
                 Sb.Append(pp.ConDB.ImplantSQL(" OR Bemerkung Like {$}", Suchtext & "%"))
+                WhereTeil = Sb.ToString
             Else
                 Select Case cbFelder.SelectedIndex
                     Case 0
@@ -397,7 +398,7 @@ Partial Public Class FrmMikroskopieDatenbank
         ' Cancelling the dialog leaves Text empty and ends here, before any query runs.
         If Text = "" Then Exit Sub
 
-        ' WhereTeil is set by the last single-field search, so the export covers the same rows as
+        ' WhereTeil is set by the last search, so the export covers the same rows as
         ' that search.
         SQL = "SELECT " & SelectTeil & " FROM " & FromTeil
         If WhereTeil <> "" Then

@@ -318,7 +318,11 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job19_ExportAlsCsv()
-        Dim F = Fenster(Nothing, Objekt("1", "Lunge; Mensch"), Objekt("2", "Leber ""alt"""))
+        Dim F = Fenster(Nothing, Objekt("1", "Lunge; Mensch"), Objekt("2", "Leber ""alt"""), Objekt("3", "Niere"))
+        F.TabControl1.SelectedTab = F.TabPage2
+        F.cbFelder.SelectedIndex = 9
+        F.tbxSuchtext.Text = "L"
+        F.btnSuche.PerformClick()
         F.TabControl1.SelectedTab = F.tpExport
         F.btnKeine.PerformClick()
         F.btmFertig.PerformClick()
