@@ -625,9 +625,9 @@ Partial Public Class FrmMikroskopieDatenbank
     End Sub
 
     Private Sub btnNeuerText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNeuerText.Click
-        ' Does nothing while ctext is Nothing. AddNew adds to whichever list the last button
-        ' loaded into ctexte.
-        If Not IsNothing(ctext) Then
+        ' Does nothing until a button has loaded a list. AddNew adds to whichever list the last
+        ' button loaded into ctexte.
+        If Not IsNothing(ctexte) Then
             tbxTexte.Text = ""
             tbxTexte.Tag = Nothing
             ctext = ctexte.AddNew

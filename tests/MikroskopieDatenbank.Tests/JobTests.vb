@@ -362,6 +362,10 @@ Public Class JobTests
     Public Sub Job21_TextlistenPflegen()
         Dim F = Fenster(Nothing, "INSERT INTO Färbetext (FärbeText) VALUES ('HE'), ('Giemsa');")
         F.TabControl1.SelectedTab = F.TabPage3
+        F.btnSchnitt.PerformClick()
+        F.btnNeuerText.PerformClick()
+        F.tbxTexte.Text = "Quer"
+        F.btnTextSave.PerformClick()
         F.btnfärben.PerformClick()
         Assert.Equal(2, F.lvTexte.Items.Count)
         F.lvTexte.Items(1).Selected = True
@@ -379,7 +383,7 @@ Public Class JobTests
         F.btnTextdelete.PerformClick()
         Assert.Equal(New String() {"PAS", "Sudan"}, F.lvTexte.Items.Cast(Of ListViewItem).Select(Function(I) I.Text).ToArray())
         F.btnSchnitt.PerformClick()
-        Assert.Equal(0, F.lvTexte.Items.Count)
+        Assert.Equal("Quer", F.lvTexte.Items(0).Text)
         F.Close()
     End Sub
 
