@@ -676,7 +676,7 @@ Partial Public Class FrmMikroskopieDatenbank
     End Sub
 
     Private Sub btnBildAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBildAdd.Click
-        Dim Filefilter As String = Texte(8) & " (*.BMP;*.JPG;*.GIF;*.PNG)|*.BMP;*.JPG;*.GIF;*.PNG|" & Texte(3) & "(*.*)|*.*"
+        Dim Filefilter As String = Texte(8) & " (*.BMP;*.JPG;*.GIF;*.PNG)|*.BMP;*.JPG;*.GIF;*.PNG;*.bmp;*.jpg;*.gif;*.png|" & Texte(3) & "(*.*)|*.*"
         Dim Bildpath As String = ""
         If pp.PicturesIntern = True Then
             If tbxPicturePfad.Text <> "" Then

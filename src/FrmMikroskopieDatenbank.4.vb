@@ -7,7 +7,7 @@ Partial Public Class FrmMikroskopieDatenbank
 #Region "BILDER"
 
     Private Sub btnBildListNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBildListNew.Click
-        Dim FilterString As String = Texte(8) & " (*.BMP;*.JPG;*.GIF;*.PNG)|*.BMP;*.JPG;*.GIF;*.PNG|" & Texte(3) & "(*.*)|*.*"
+        Dim FilterString As String = Texte(8) & " (*.BMP;*.JPG;*.GIF;*.PNG)|*.BMP;*.JPG;*.GIF;*.PNG;*.bmp;*.jpg;*.gif;*.png|" & Texte(3) & "(*.*)|*.*"
         Dim InitDir As String = ""
         If pp.PicturesIntern = True Then
             If tbxPicturePfad.Text <> "" Then

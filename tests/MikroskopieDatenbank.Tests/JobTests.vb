@@ -145,8 +145,13 @@ Public Class JobTests
         Dim Anders As String = Bilder("Leber", 1)
         Dim F = Fenster(Nothing, Objekt("1", "Lunge"))
         F.cbxEinzelbilder.Checked = True
-        Antworte(Sub(D) Datei(D, Pfad & "bild2.jpg", "Open"))
+        Dim Gezeigt As String() = Nothing
+        Antworte(Sub(D)
+                     Gezeigt = Liste(D, Pfad)
+                     Datei(D, Pfad & "bild2.jpg", "Open")
+                 End Sub)
         F.btnBildAdd.PerformClick()
+        Assert.Equal(New String() {"bild1.jpg", "bild2.jpg"}, Gezeigt)
         Dim Meldung As String = ""
         Antworte(Sub(D)
                      Antworte(Sub(M)
@@ -161,8 +166,12 @@ Public Class JobTests
         Antworte(Sub(D) Klicke(D, "Yes"))
         F.btnSave.PerformClick()
         Assert.Equal("bild2.jpg", Abfrage("SELECT Picture FROM Pictures;"))
-        Antworte(Sub(D) Datei(D, Anders & "bild1.jpg", "Open"))
+        Antworte(Sub(D)
+                     Gezeigt = Liste(D, Anders)
+                     Datei(D, Anders & "bild1.jpg", "Open")
+                 End Sub)
         F.btnBildListNew.PerformClick()
+        Assert.Equal(New String() {"bild1.jpg"}, Gezeigt)
         Assert.Equal("bild1.jpg", F.ListBoxBilder.Items(0))
         Assert.Equal(Anders.TrimEnd("/"c).Replace("/", "\"), F.tbxPicturePfad.Text)
         F.Close()

@@ -132,6 +132,17 @@ Friend Module Testumgebung
         Klicke(F, Knopf)
     End Sub
 
+    ''' <summary>Dateidialog: in den Ordner wechseln und die Namen lesen, die er zeigt.</summary>
+    Friend Function Liste(ByVal F As Form, ByVal Verzeichnis As String) As String()
+        Datei(F, Verzeichnis, "Open")
+        Dim Ansicht As ListView = Alle(Of ListView)(F)(0)
+        Warte(Function() Ansicht.Items.Count > 0)
+        ' Mono legt die Vorschaubilder im Hintergrund an; der Dialog bleibt offen, bis sie fertig
+        ' sind.
+        Warte(Function() False, 2)
+        Return Ansicht.Items.Cast(Of ListViewItem).Select(Function(I) I.Text).ToArray()
+    End Function
+
     Friend Function Alle(Of T As Control)(ByVal C As Control) As List(Of T)
         Dim Liste As New List(Of T)
         For Each K As Control In C.Controls
