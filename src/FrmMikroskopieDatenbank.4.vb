@@ -462,9 +462,10 @@ Partial Public Class FrmMikroskopieDatenbank
                 If i Mod 100 = 0 Then SWriter.Flush() 'Sofort speichern
                 For Spalte = 0 To j
                     tmpString = pp.ConDB.GetValue(Spalte, OEDR)
-                    ' CR LF pairs are replaced, and the lone LF that the text boxes write under Mono.
+                    ' The same replacement as in the list: CR LF pairs and the lone LF that the text
+                    ' boxes write under Mono.
                     If cbUmruch.Checked Then
-                        tmpString = tmpString.Replace(vbCrLf, " ").Replace(vbLf, " ")
+                        tmpString = CRLVRaus(tmpString)
                     End If
 
                     If Raute <> "" Then
