@@ -64,7 +64,7 @@ Public Class clsTexte
     Public Overrides Function ToString() As String
         ' Line breaks become spaces so a multi-line text shows on one line in lists and combo
         ' boxes.
-        ToString = mText.Replace(vbCrLf, " ")
+        ToString = mText.Replace(vbCrLf, " ").Replace(vbLf, " ")
     End Function
 
     Public Sub Save()

@@ -373,7 +373,7 @@ Public Class JobTests
         F.TabControl1.SelectedTab = F.TabPage3
         F.btnSchnitt.PerformClick()
         F.btnNeuerText.PerformClick()
-        F.tbxTexte.Text = "Quer"
+        F.tbxTexte.Text = "Quer" & vbLf & "längs"
         F.btnTextSave.PerformClick()
         F.btnfärben.PerformClick()
         Assert.Equal(2, F.lvTexte.Items.Count)
@@ -392,7 +392,7 @@ Public Class JobTests
         F.btnTextdelete.PerformClick()
         Assert.Equal(New String() {"PAS", "Sudan"}, F.lvTexte.Items.Cast(Of ListViewItem).Select(Function(I) I.Text).ToArray())
         F.btnSchnitt.PerformClick()
-        Assert.Equal("Quer", F.lvTexte.Items(0).Text)
+        Assert.Equal("Quer längs", F.lvTexte.Items(0).Text)
         F.Close()
     End Sub
 
