@@ -680,7 +680,7 @@ Partial Public Class FrmMikroskopieDatenbank
         Dim Bildpath As String = ""
         If pp.PicturesIntern = True Then
             If tbxPicturePfad.Text <> "" Then
-                Bildpath = tbxPicturePfad.Text.Replace("\\", PubPicPfad)
+                Bildpath = tbxPicturePfad.Text.Replace("\\", PubPicPfad & "\")
             Else
                 Bildpath = PubPicPfad
             End If

@@ -12,8 +12,8 @@ Partial Public Class FrmMikroskopieDatenbank
         If pp.PicturesIntern = True Then
             If tbxPicturePfad.Text <> "" Then
                 ' A stored path beginning with "\\" is relative to the picture root, so the marker
-                ' is replaced by PubPicPfad before it is used as the start folder.
-                InitDir = tbxPicturePfad.Text.Replace("\\", PubPicPfad)
+                ' is replaced by PubPicPfad and "\" before it is used as the start folder.
+                InitDir = tbxPicturePfad.Text.Replace("\\", PubPicPfad & "\")
             Else
                 InitDir = PubPicPfad
             End If

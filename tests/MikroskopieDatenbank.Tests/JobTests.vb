@@ -143,11 +143,11 @@ Public Class JobTests
     Public Sub Job10_BilderEinzelnAuswaehlen()
         Dim Pfad As String = Bilder("Lunge", 2)
         Dim Anders As String = Bilder("Leber", 1)
-        Dim F = Fenster(Nothing, Objekt("1", "Lunge"))
+        Dim F = Fenster("[Pictures]|Intern=1", Objekt("1", "Leber", Pfad:="\\Leber", Einzeln:=1), Objekt("2", "Lunge", Pfad:="\\Lunge"))
         F.cbxEinzelbilder.Checked = True
         Dim Gezeigt As String() = Nothing
         Antworte(Sub(D)
-                     Gezeigt = Liste(D, Pfad)
+                     Gezeigt = Liste(D)
                      Datei(D, Pfad & "bild2.jpg", "Open")
                  End Sub)
         F.btnBildAdd.PerformClick()
@@ -166,14 +166,19 @@ Public Class JobTests
         Antworte(Sub(D) Klicke(D, "Yes"))
         F.btnSave.PerformClick()
         Assert.Equal("bild2.jpg", Abfrage("SELECT Picture FROM Pictures;"))
+        ' Nach einem Neustart beginnt der Dialog im Ordner des Datensatzes, nicht bei der zuletzt
+        ' gewählten Datei.
+        F.Close()
+        F = Oeffne()
+        F.btnPos1.PerformClick()
         Antworte(Sub(D)
-                     Gezeigt = Liste(D, Anders)
-                     Datei(D, Anders & "bild1.jpg", "Open")
+                     Gezeigt = Liste(D)
+                     Datei(D, Pfad & "bild1.jpg", "Open")
                  End Sub)
         F.btnBildListNew.PerformClick()
         Assert.Equal(New String() {"bild1.jpg"}, Gezeigt)
         Assert.Equal("bild1.jpg", F.ListBoxBilder.Items(0))
-        Assert.Equal(Anders.TrimEnd("/"c).Replace("/", "\"), F.tbxPicturePfad.Text)
+        Assert.Equal("\\Lunge", F.tbxPicturePfad.Text)
         F.Close()
     End Sub
 

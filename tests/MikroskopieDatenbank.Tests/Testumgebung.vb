@@ -52,6 +52,9 @@ Friend Module Testumgebung
         Next
         File.Delete(IniDatei)
         File.Delete(Geoeffnet)
+        ' Monos Dateidialog merkt sich hier seinen letzten Ordner und beginnt dort, wenn der
+        ' Startordner fehlt.
+        File.Delete(Environment.GetEnvironmentVariable("HOME") & "/.mono/mwf_config")
         If Ini IsNot Nothing Then File.WriteAllText(IniDatei, Ini.Replace("|", vbCrLf))
     End Sub
 
@@ -132,9 +135,8 @@ Friend Module Testumgebung
         Klicke(F, Knopf)
     End Sub
 
-    ''' <summary>Dateidialog: in den Ordner wechseln und die Namen lesen, die er zeigt.</summary>
-    Friend Function Liste(ByVal F As Form, ByVal Verzeichnis As String) As String()
-        Datei(F, Verzeichnis, "Open")
+    ''' <summary>Dateidialog: die Namen lesen, die er in seinem Startordner zeigt.</summary>
+    Friend Function Liste(ByVal F As Form) As String()
         Dim Ansicht As ListView = Alle(Of ListView)(F)(0)
         Warte(Function() Ansicht.Items.Count > 0)
         ' Mono legt die Vorschaubilder im Hintergrund an; der Dialog bleibt offen, bis sie fertig
