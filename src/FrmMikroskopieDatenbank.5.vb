@@ -79,7 +79,7 @@ Partial Public Class FrmMikroskopieDatenbank
             sSQL = "ALTER TABLE Objekte ADD SofortAnzeige YESNO DEFAULT NO"
             StartModul.pp.ConDB.ExecuteNQ(sSQL)
 
-            sSQL = "ALTER TABLE Pictures ADD X Integer NULL DEFAULT 0,Y Integer NULL DEFAULT 0)"
+            sSQL = "ALTER TABLE Pictures ADD X Integer NULL DEFAULT 0,Y Integer NULL DEFAULT 0"
             StartModul.pp.ConDB.ExecuteNQ(sSQL)
 
             Try
@@ -184,7 +184,7 @@ Partial Public Class FrmMikroskopieDatenbank
         sCOLTable.Dispose()
 
         If EXISTcol = False Then
-            sSQL = "ALTER TABLE Pictures ADD Objektiv varchar(50) NULL,Kamera varchar(50) NULL)"
+            sSQL = "ALTER TABLE Pictures ADD Objektiv varchar(50) NULL,Kamera varchar(50) NULL"
             StartModul.pp.ConDB.ExecuteNQ(sSQL)
         End If
 

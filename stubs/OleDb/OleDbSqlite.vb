@@ -2,8 +2,10 @@
 ' because Mono's System.Data.OleDb is not implemented. It is compiled into the program and binds
 ' before System.Data's types of the same names. It serves the Jet provider only and hands every
 ' statement on to SQLite through Mono.Data.Sqlite: the .mdb files are SQLite files here. Jet SQL
-' that SQLite reads otherwise (SELECT TOP n, DELETE * FROM, #date#, True/False, @@IDENTITY) is
-' rewritten outside quoted texts; everything else is passed on as it is.
+' that SQLite reads otherwise (SELECT TOP n, DELETE * FROM, #date#, True/False, @@IDENTITY,
+' IDENTITY(n,m), DEFAULT NO) is rewritten outside quoted texts, an ALTER TABLE that adds several
+' columns becomes one per column, and a foreign key added later becomes triggers for its
+' cascades; everything else is passed on as it is.
 Imports System.Data.Common
 Imports System.IO
 Imports System.Text
@@ -161,11 +163,36 @@ Namespace Global.System.Data.OleDb
                     Teil = Regex.Replace(Teil, "\bTrue\b", "1", RegexOptions.IgnoreCase)
                     Teil = Regex.Replace(Teil, "\bFalse\b", "0", RegexOptions.IgnoreCase)
                     Teil = Teil.Replace("@@IDENTITY", "last_insert_rowid()")
+                    ' "Integer IDENTITY(1,1) ... PRIMARY KEY" becomes SQLite's own counter
+                    Teil = Regex.Replace(Teil, "\s*\bIDENTITY\s*\(\s*\d+\s*,\s*\d+\s*\)", "", RegexOptions.IgnoreCase)
+                    Teil = Regex.Replace(Teil, "\bDEFAULT\s+NO\b", "DEFAULT 0", RegexOptions.IgnoreCase)
                     SB.Append(Teil)
                 End If
             Next
             Dim Ergebnis As String = SB.ToString.TrimEnd()
             If Limit <> "" Then Ergebnis = Ergebnis.TrimEnd(";"c) & " LIMIT " & Limit & ";"
+            Dim Alter As Match = Regex.Match(Ergebnis, "^\s*ALTER\s+TABLE\s+(\S+)\s+ADD\s+(?!CONSTRAINT\b)(.+?);?$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            If Alter.Success Then
+                Ergebnis = ""
+                ' Commas inside brackets, as in DECIMAL(10,2), do not part columns
+                For Each Spalte As String In Regex.Split(Alter.Groups(2).Value, ",(?![^(]*\))")
+                    Ergebnis &= "ALTER TABLE " & Alter.Groups(1).Value & " ADD " & Spalte.Trim & "; "
+                Next
+            End If
+            Dim Fk As Match = Regex.Match(Ergebnis, "^\s*ALTER\s+TABLE\s+(\w+)\s+ADD\s+CONSTRAINT\s+(\w+)\s+FOREIGN\s+KEY\s*\((\w+)\)\s*REFERENCES\s+(\w+)\s*\((\w+)\)(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            If Fk.Success Then
+                ' {0} the table, {1} the constraint, {2} its column, {3} and {4} what it refers to
+                Dim G As GroupCollection = Fk.Groups
+                Dim Werte As Object() = {G(1).Value, G(2).Value, G(3).Value, G(4).Value, G(5).Value}
+                Dim Trigger As String = ""
+                If Regex.IsMatch(G(6).Value, "ON\s+DELETE\s+CASCADE", RegexOptions.IgnoreCase) Then
+                    Trigger &= String.Format("CREATE TRIGGER {1}_Delete AFTER DELETE ON {3} BEGIN DELETE FROM {0} WHERE {2} = OLD.{4}; END; ", Werte)
+                End If
+                If Regex.IsMatch(G(6).Value, "ON\s+UPDATE\s+CASCADE", RegexOptions.IgnoreCase) Then
+                    Trigger &= String.Format("CREATE TRIGGER {1}_Update AFTER UPDATE OF {4} ON {3} BEGIN UPDATE {0} SET {2} = NEW.{4} WHERE {2} = OLD.{4}; END; ", Werte)
+                End If
+                If Trigger <> "" Then Ergebnis = Trigger
+            End If
             Return Ergebnis
         End Function
     End Class

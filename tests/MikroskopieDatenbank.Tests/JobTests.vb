@@ -19,6 +19,13 @@ Public Class JobTests
         F = Oeffne()
         Assert.Equal("9", F.tbxObjektNr.Text)
         F.Close()
+        ' eine ältere Datenbank: ohne LinkList, SofortAnzeige und die Bildspalten X bis Kamera
+        F = Fenster(Nothing, Objekt("3", "Niere"), "UPDATE Objekte SET Link2 = 'https://example.org/niere';", "DROP TABLE LinkList;", "ALTER TABLE Objekte DROP COLUMN SofortAnzeige;",
+                    "ALTER TABLE Pictures DROP COLUMN X;", "ALTER TABLE Pictures DROP COLUMN Y;", "ALTER TABLE Pictures DROP COLUMN Objektiv;", "ALTER TABLE Pictures DROP COLUMN Kamera;")
+        Assert.Equal("Niere", F.tbxBezeichnung.Text)
+        Assert.Equal("https://example.org/niere", Abfrage("SELECT LinkText FROM LinkList WHERE LinkBemerkung = 'Link2';"))
+        Assert.Equal("4", Abfrage("SELECT COUNT(*) FROM pragma_table_info('Pictures') WHERE name IN ('X', 'Y', 'Objektiv', 'Kamera');"))
+        F.Close()
     End Sub
 
     <Fact>
