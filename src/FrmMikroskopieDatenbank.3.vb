@@ -35,7 +35,8 @@ Partial Public Class FrmMikroskopieDatenbank
         If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Pfade des Dialogs mit "\" wie im übrigen Programm
             StartPath = FolderBrowserDialog1.SelectedPath.Replace(IO.Path.DirectorySeparatorChar, "\"c)
-            If pp.PicturesIntern = True Then
+            ' A folder outside the picture root has no "\PICTURES" and keeps its full path.
+            If pp.PicturesIntern = True And StartPath.IndexOf("\PICTURES") >= 0 Then
 
                 ' "\PICTURES" is 9 characters long. The part after it becomes a path relative to
                 ' the picture root, marked by a leading "\\". Example: "C:\App\PICTURES\Slides"
@@ -306,13 +307,15 @@ Partial Public Class FrmMikroskopieDatenbank
             Dim bmp As Bitmap
             Dim imgsize As Image
             For Each item As cBild In Pictures
-                Dim fs As New FileStream(item.FullName, IO.FileMode.Open)
-                bmp = New Bitmap(fs)
-                fs.Close()
+                Using fs As New FileStream(item.FullName, IO.FileMode.Open)
+                    bmp = New Bitmap(fs)
+                End Using
                 ' Every thumbnail is scaled to PictureBox1's size, including those shown in boxes
                 ' 2 to 4.
                 imgsize = AutoSizeImage(bmp, PictureBox1.Width, PictureBox1.Height, False)
                 item.Bild = imgsize
+                ' A picture that needs no scaling is its own thumbnail and stays.
+                If imgsize IsNot bmp Then bmp.Dispose()
             Next
 
         Catch ex As Exception
@@ -326,18 +329,22 @@ Partial Public Class FrmMikroskopieDatenbank
             ' All four boxes and labels are cleared first so that boxes beyond the end of the list
             ' stay empty.
             Me.PictureBox1.Image = Nothing
+            Me.PictureBox1.Tag = Nothing
             lblP1.Text = ""
             lblP1.Tag = Nothing
 
             Me.PictureBox2.Image = Nothing
+            Me.PictureBox2.Tag = Nothing
             lblP2.Text = ""
             lblP2.Tag = Nothing
 
             Me.PictureBox3.Image = Nothing
+            Me.PictureBox3.Tag = Nothing
             lblP3.Text = ""
             lblP3.Tag = Nothing
 
             Me.PictureBox4.Image = Nothing
+            Me.PictureBox4.Tag = Nothing
             lblP4.Text = ""
             lblP4.Tag = Nothing
 
@@ -455,22 +462,26 @@ Partial Public Class FrmMikroskopieDatenbank
 
     Private Sub PictureBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.DoubleClick
         Dim Pic As cBild = PictureBox1.Tag
-        StarteBildbearbeitung(Pic.FullName)
+        ' An empty box carries no cBild.
+        If Not IsNothing(Pic) Then StarteBildbearbeitung(Pic.FullName)
     End Sub
 
     Private Sub PictureBox2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.DoubleClick
         Dim Pic As cBild = PictureBox2.Tag
-        StarteBildbearbeitung(Pic.FullName)
+        ' An empty box carries no cBild.
+        If Not IsNothing(Pic) Then StarteBildbearbeitung(Pic.FullName)
     End Sub
 
     Private Sub PictureBox3_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox3.DoubleClick
         Dim Pic As cBild = PictureBox3.Tag
-        StarteBildbearbeitung(Pic.FullName)
+        ' An empty box carries no cBild.
+        If Not IsNothing(Pic) Then StarteBildbearbeitung(Pic.FullName)
     End Sub
 
     Private Sub PictureBox4_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox4.DoubleClick
         Dim Pic As cBild = PictureBox4.Tag
-        StarteBildbearbeitung(Pic.FullName)
+        ' An empty box carries no cBild.
+        If Not IsNothing(Pic) Then StarteBildbearbeitung(Pic.FullName)
     End Sub
 
     Private Sub StarteBildbearbeitung(ByVal Name As String)
@@ -483,10 +494,9 @@ Partial Public Class FrmMikroskopieDatenbank
             If Environment.OSVersion.Platform = PlatformID.Unix Then process.StartInfo = New ProcessStartInfo("xdg-open", """" & process.StartInfo.FileName & """")
             process.Start()
             ' Dispose releases only this Process object, and the started program keeps running.
-            ' Errors are ignored without a message.
             process.Dispose()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -706,7 +716,8 @@ Partial Public Class FrmMikroskopieDatenbank
                 pos = filepathname.LastIndexOf("\")
                 filename = filepathname.Substring(pos + 1)
                 Bildpath = filepathname.Substring(0, pos)
-                If pp.PicturesIntern = True Then
+                ' A folder outside the picture root keeps its full path, as in btnPfadsuche_Click.
+                If pp.PicturesIntern = True And Bildpath.IndexOf("\PICTURES") >= 0 Then
                     Dim startindex As Integer = Bildpath.IndexOf("\PICTURES")
                     If Bildpath.Length > (startindex + 9) Then
                         startindex = startindex + 1

@@ -57,11 +57,12 @@ Partial Public Class FrmMikroskopieDatenbank
 
                 ' tbxPicturePfad ends up holding the folder of the last file selected.
                 InitDir = Name.Substring(0, index)
-                If pp.PicturesIntern Then
+                If pp.PicturesIntern And InitDir.IndexOf("\PICTURES") >= 0 Then
                     ' Converts the folder to a path relative to the picture root by cutting at
                     ' "\PICTURES" (9 characters). Example: "C:\Data\PICTURES\Moos" gives Pos 7;
                     ' the length 21 exceeds 16, so the cut starts at 17 and the result is
-                    ' "\\Moos". The folder PICTURES itself becomes "\\".
+                    ' "\\Moos". The folder PICTURES itself becomes "\\". A folder outside the
+                    ' picture root keeps its full path.
                     Pos = InitDir.IndexOf("\PICTURES")
                     If InitDir.Length > Pos + 9 Then
                         Pos += 1

@@ -143,6 +143,17 @@ Public Class JobTests
         Assert.Equal(Color.Black, F.tbxPicturePfad.ForeColor)
         F.btnEnd.PerformClick()
         Assert.Equal(Color.Red, F.tbxPicturePfad.ForeColor)
+        ' ein Ordner außerhalb von PICTURES behält seinen ganzen Pfad
+        Dim Fremd As String = Ordner & "Fremd"
+        Directory.CreateDirectory(Fremd)
+        File.Copy(Pfad & "bild1.jpg", Fremd & "/bild1.jpg", True)
+        Antworte(Sub(D)
+                     F.FolderBrowserDialog1.SelectedPath = Fremd
+                     Klicke(D, "OK")
+                 End Sub)
+        F.btnPfadsuche.PerformClick()
+        Assert.Equal(Fremd.Replace("/", "\"), F.tbxPicturePfad.Text)
+        Assert.EndsWith(vbNewLine & "1", F.lblAnzbilder.Text)
         F.Close()
     End Sub
 
@@ -186,6 +197,13 @@ Public Class JobTests
         Assert.Equal(New String() {"bild1.jpg"}, Gezeigt)
         Assert.Equal("bild1.jpg", F.ListBoxBilder.Items(0))
         Assert.Equal("\\Lunge", F.tbxPicturePfad.Text)
+        ' eine Datei außerhalb von PICTURES: der Ordner behält seinen ganzen Pfad
+        Dim Fremd As String = Ordner & "Fremd"
+        Directory.CreateDirectory(Fremd)
+        File.Copy(Pfad & "bild1.jpg", Fremd & "/bild1.jpg", True)
+        Antworte(Sub(D) Datei(D, Fremd & "/bild1.jpg", "Open"))
+        F.btnBildListNew.PerformClick()
+        Assert.Equal(Fremd.Replace("/", "\"), F.tbxPicturePfad.Text)
         F.Close()
     End Sub
 
@@ -211,6 +229,8 @@ Public Class JobTests
     Public Sub Job12_BildImZugeordnetenProgrammOeffnen()
         Dim Pfad As String = Bilder("Lunge", 1)
         Dim F = Fenster(Nothing, Objekt("1", "Lunge", Pfad:=Pfad, Sofort:=1))
+        ' das leere zweite Feld öffnet nichts
+        Ereignis(F.PictureBox2, "OnDoubleClick", EventArgs.Empty)
         Ereignis(F.PictureBox1, "OnDoubleClick", EventArgs.Empty)
         Assert.True(Warte(Function() File.Exists(Geoeffnet)))
         Assert.Equal(Pfad & "bild1.jpg", File.ReadAllText(Geoeffnet).Trim())
