@@ -82,11 +82,10 @@ Public Class frmExif
 
                     Case CInt(33437)
                         ListItm = lvProp.Items.Add("Aperture")
-                        ' Only the low 16 bits of the numerator are read. A comma goes before the
-                        ' last digit, so 28 shows as "2,8" and 5 shows as ",5".
+                        ' Numerator at byte 0 over the denominator at byte 4, each read as 16 bits
+                        ' and shown in the current culture, so 28/10 shows as "2,8" and 4/1 as "4".
                         i = BitConverter.ToInt16(myPropertyItem.Value, 0)
-                        str = i.ToString
-                        str = str.Insert(str.Length - 1, ",")
+                        str = Math.Round(i / BitConverter.ToInt16(myPropertyItem.Value, 4), 1).ToString
                         ListItm.SubItems.Add(str)
                     Case CInt(34855)
                         ListItm = lvProp.Items.Add("ISO")
@@ -99,9 +98,9 @@ Public Class frmExif
                         ListItm.SubItems.Add(Ascii.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
                     Case CInt(37386)
                         ListItm = lvProp.Items.Add("Focal Length")
-                        ' The division result is stored in an Integer, so 1850 gives 18.5, which
-                        ' rounds to 18.
-                        i = BitConverter.ToInt16(myPropertyItem.Value, 0) / 100
+                        ' Numerator over denominator, stored in an Integer, so 185/10 gives 18.5,
+                        ' which rounds to 18.
+                        i = BitConverter.ToInt16(myPropertyItem.Value, 0) / BitConverter.ToInt16(myPropertyItem.Value, 4)
                         str = i.ToString
                         ListItm.SubItems.Add(str)
                     Case CInt(33434)

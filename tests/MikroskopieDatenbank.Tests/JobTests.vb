@@ -240,6 +240,13 @@ Public Class JobTests
     <Fact>
     Public Sub Job13_ExifDatenZeigen()
         Dim Pfad As String = Bilder("Lunge", 1)
+        ' Exif hinter dem Dateianfang: Blende 280/100 und Brennweite 350/10 im Exif-Verzeichnis
+        Dim Exif As New List(Of Byte) From {&HFF, &HD8, &HFF, &HE1, 0, 80, 69, 120, 105, 102, 0, 0,
+            73, 73, 42, 0, 8, 0, 0, 0, 1, 0, &H69, &H87, 4, 0, 1, 0, 0, 0, 26, 0, 0, 0, 0, 0, 0, 0,
+            2, 0, &H9D, &H82, 5, 0, 1, 0, 0, 0, 56, 0, 0, 0, &HA, &H92, 5, 0, 1, 0, 0, 0, 64, 0, 0, 0, 0, 0, 0, 0,
+            24, 1, 0, 0, 100, 0, 0, 0, 94, 1, 0, 0, 10, 0, 0, 0}
+        Exif.AddRange(File.ReadAllBytes(Pfad & "bild1.jpg").Skip(2))
+        File.WriteAllBytes(Pfad & "bild1.jpg", Exif.ToArray())
         Dim F = Fenster(Nothing, Objekt("1", "Lunge", Pfad:=Pfad, Sofort:=1))
         Dim Werte As New List(Of String)
         Antworte(Sub(D)
@@ -249,7 +256,7 @@ Public Class JobTests
                      Klicke(D, "Beenden")
                  End Sub)
         Ereignis(F.PictureBox1, "OnMouseUp", Rechtsklick())
-        Assert.Equal(New String() {"Height=240", "Width=320"}, Werte.ToArray())
+        Assert.Equal(New String() {"Height=240", "Width=320", "X Resolution=72", "Y Resolution=72", "Aperture=2,8", "Focal Length=35"}, Werte.ToArray())
         F.Close()
     End Sub
 
