@@ -162,6 +162,8 @@ Public Class clsImages
             instr = MyCon.ImplantSQL(instr, iObjektID, test.Picture, test.X, test.Y, test.Objektiv, test.Kamera)
             test.id = MyCon.ExecuteQKey(instr)
         Next
+        ' Reloaded in place of the saved items, so each picture is listed once
+        Me.List.Clear()
         Me.LoadAllPictures()
     End Sub
 

@@ -246,7 +246,12 @@ Public Class clsObjekt
         ElseIf mObjektNr = "" And pp.Nummernkreis = 2 Then
             Exit Sub
         End If
-        If Me.IsNummerVorhandem(mObjektNr) Then
+        ' A loaded record is updated under its ID, even with a changed number. A new one whose
+        ' number exists overwrites the stored record of that number.
+        If mID = 0 And Me.IsNummerVorhandem(mObjektNr) Then
+            mID = MyCon.ExecuteSCInt(MyCon.ImplantSQL("SELECT ID FROM Objekte WHERE ObjektNr={$};", mObjektNr))
+        End If
+        If mID > 0 Then
             Me.Update()
         Else
             Me.Insert()

@@ -60,6 +60,17 @@ Public Class RegelTests
         F.btnSave.PerformClick()
         Assert.Equal("B 2", F.tbxObjektNr.Text)
         Assert.True(F.btnSave.Enabled)
+        ' eine neue Nummer für den gezeigten Datensatz ändert ihn, statt einen zweiten anzulegen
+        F.tbxErzwingen.Text = "C 3"
+        F.btnSave.PerformClick()
+        Assert.Equal("C 3|Neu", Abfrage("SELECT group_concat(ObjektNr || '|' || ObjektBezeichnung) FROM Objekte WHERE ObjektNr <> 'A-1';"))
+        ' ein neuer Datensatz mit vorhandener Nummer überschreibt nach "Ja" den gespeicherten
+        F.btnNew.PerformClick()
+        F.tbxBezeichnung.Text = "Ersatz"
+        F.tbxErzwingen.Text = "A-1"
+        Antworte(Sub(D) Klicke(D, "Yes"))
+        F.btnSave.PerformClick()
+        Assert.Equal("Ersatz", Abfrage("SELECT group_concat(ObjektBezeichnung) FROM Objekte WHERE ObjektNr = 'A-1';"))
         F.Close()
     End Sub
 
@@ -151,6 +162,7 @@ Public Class RegelTests
         Bilder.SaveAllPictures(0)
         Assert.Equal("0", Abfrage("SELECT COUNT(*) FROM Pictures;"))
         Bilder.SaveAllPictures(1)
+        Assert.Equal(1, Bilder.Count)
         Dim Gelesen = New clsImages(1).Cast(Of clsImage).ToList()
         Assert.Equal("a.jpg|1|2|40x|K", String.Join("|", Gelesen.Select(Function(B) B.Picture & "|" & B.X & "|" & B.Y & "|" & B.Objektiv & "|" & B.Kamera)))
         Dim L As New clsLinkList With {.ObjektID = 1, .LinkGruppe = "G", .LinkBemerkung = "B", .LinkText = "u"}
