@@ -1,6 +1,7 @@
 Imports System.Text
 Imports System.Globalization
 Imports System.Text.RegularExpressions
+Imports System.Runtime.InteropServices
 
 Public Class FunctionLib
 
@@ -17,13 +18,13 @@ Public Class FunctionLib
          ByVal lpFileName As String) _
      As Integer
 
-    'Benutzte API Funktion
+    'Benutzte API Funktion; Schlüssel und Wert als LPStr, damit Nothing als NULL ankommt
     Private Declare Function WritePrivateProfileString _
         Lib "kernel32.dll" _
             Alias "WritePrivateProfileString" _
             (ByVal lpAppName As String, _
-             ByVal lpKeyName As String, _
-             ByVal lpString As String, _
+             <MarshalAs(UnmanagedType.LPStr)> ByVal lpKeyName As String, _
+             <MarshalAs(UnmanagedType.LPStr)> ByVal lpString As String, _
              ByVal lpFileName As String) _
          As Integer
 
@@ -124,7 +125,8 @@ Public Class FunctionLib
 
     'Löscht eine Section
     Public Sub INIDeleteSection(ByVal IniName As String, ByVal Sect$)
-        WritePrivateProfileString(Sect, "", "", IniName)
+        ' No key name (Nothing) removes the whole section.
+        WritePrivateProfileString(Sect, Nothing, Nothing, IniName)
     End Sub
 #End Region
 
@@ -220,9 +222,9 @@ Public Class FunctionLib
 
 #Region "varias"
     Friend Sub waitSeconds(ByVal Second As Single)
-        ' Timer counts seconds since midnight and restarts at 0 then. In the last five seconds of
-        ' the day, a short wait could therefore never reach EndTime, so the sub returns at once.
-        If TimeOfDay >= #11:59:55 PM# Then Exit Sub
+        ' Timer counts seconds since midnight and restarts at 0 then. A wait that would reach
+        ' midnight could therefore never reach EndTime, so the sub returns at once.
+        If DateAndTime.Timer + Second >= 86400 Then Exit Sub
         Dim StartTime As Double
         Dim EndTime As Double
         StartTime = DateAndTime.Timer

@@ -1,8 +1,9 @@
 /* STAND-IN for kernel32.dll's GetPrivateProfileString and WritePrivateProfileString, which
  * FunctionLib declares for Mikro.ini and which Linux does not have. The program's .exe.config maps
  * kernel32.dll to this library. Just these two functions, as FunctionLib calls them: section and
- * key names match without regard to case, "\" in the file name is read as "/". Strings come as
- * UTF-8 from Mono; the returned length counts characters, as the caller cuts its buffer with it. */
+ * key names match without regard to case, "\" in the file name is read as "/", and a write with
+ * no key (NULL) removes the whole section. Strings come as UTF-8 from Mono; the returned length
+ * counts characters, as the caller cuts its buffer with it. */
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
@@ -106,6 +107,7 @@ int WritePrivateProfileString(const char *section, const char *key, const char *
         free(text);
         return 0;
     }
+    if (!key) done = 1; /* nothing to write: the section's lines are left out below */
     for (line = text; line && *line; line = next) {
         char copy[1024], *eq;
         size_t len = strcspn(line, "\n");
@@ -130,6 +132,7 @@ int WritePrivateProfileString(const char *section, const char *key, const char *
                 continue;
             }
         }
+        if (!key && in_section) continue;
         fprintf(out, "%s\r\n", copy);
     }
     if (!done) {

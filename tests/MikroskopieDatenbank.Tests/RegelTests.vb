@@ -92,6 +92,10 @@ Public Class RegelTests
         Assert.Equal(13, Fl.INIGetInt(IniDatei, "A", "i"))
         Assert.Equal(7, Fl.INIGetInt(IniDatei, "B", "i"))
         Assert.True(Fl.INIGetBool(IniDatei, "C", "neu"))
+        Fl.INIDeleteSection(IniDatei, "B")
+        Assert.Equal(0, Fl.INIGetInt(IniDatei, "B", "i"))
+        Assert.Equal(13, Fl.INIGetInt(IniDatei, "A", "i"))
+        Assert.True(Fl.INIGetBool(IniDatei, "C", "neu"))
     End Sub
 
     <Fact>
