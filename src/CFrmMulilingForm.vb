@@ -1,7 +1,7 @@
 Public Class CFrmMulilingForm
 
     ''' <summary>
-    ''' Never reset, so a reused instance returns True after any earlier save.
+    ''' Reset by StarteForm, so a reused instance returns True only after a save in this showing.
     ''' </summary>
     Dim ok As Boolean = False
 
@@ -22,6 +22,7 @@ Public Class CFrmMulilingForm
         lblEnglish.Text = EText
         txtMultiling.Text = mText
         Label3.Text = LabelName
+        ok = False
 
         Me.ShowDialog()
 

@@ -1,5 +1,5 @@
 Public Class FrmXY
-    Dim OK As Boolean = True
+    Dim OK As Boolean = False
     Dim BB As cBild
     Public Function StartrXY(ByVal Obj As String, ByVal Bild As cBild) As Boolean
         lblXYInfo.Text = Obj

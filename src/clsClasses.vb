@@ -124,9 +124,9 @@ Friend Class clsMultiling
             dt = mCon.ReaderRead(SQL)
 
             While dt.Read
-                Dim ScText As String = dt.GetString(0)
-                DE_Text = dt.GetString(0)
-                retname = dt.GetString(1)
+                Dim ScText As String = mCon.GetString(0, dt)
+                DE_Text = mCon.GetString(0, dt)
+                retname = mCon.GetString(1, dt)
                 If retname = "" Then retname = DE_Text
             End While
             mCon.ReaderClos(dt)
@@ -337,6 +337,8 @@ Friend Class clsMultiling
             SQL = mCon.ImplantSQL(SQL, mFormName, ControlName, LastTextID)
 
             mCon.ExecuteNQ(SQL)
+            ' The cached rows get the new key too, so a second translation of the form finds it.
+            dtForm.Rows.Add(TranslateText, ControlName)
 
         End If
 
@@ -409,6 +411,9 @@ Friend Class clsMultiling
         '
         Dim W As Control
         Dim SelektCtl As Control
+        ' A column or a toolbar button takes the edited text itself, not its control.
+        Dim SelektSpalte As ColumnHeader = Nothing
+        Dim SelektKnopf As ToolBarButton = Nothing
         ' X and y are screen coordinates. A 1 by 1 rectangle turns the hit tests into point tests
         ' against RectangleToScreen results.
         Dim Screen As Drawing.Rectangle = New Drawing.Rectangle(X, y, 1, 1)
@@ -444,10 +449,11 @@ Friend Class clsMultiling
                 Dim TabB As ToolBarButton
                 Dim Rect As Drawing.Rectangle
                 For Each TabB In TabT.Buttons
-                    Rect = ctl.RectangleToScreen(TabB.Rectangle)
+                    Rect = TabT.RectangleToScreen(TabB.Rectangle)
                     If Rect.IntersectsWith(Screen) Then
                         ControlName = TabT.Name & "/B" & TabB.Text
                         SelektCtl = W
+                        SelektKnopf = TabB
                         Exit For
                     End If
                 Next
@@ -465,6 +471,7 @@ Friend Class clsMultiling
                     If Rect.IntersectsWith(Screen) Then
                         ControlName = W.Name & "Ch" & Col.Index.ToString
                         SelektCtl = W
+                        SelektSpalte = Col
                         Exit For
                     End If
                 Next
@@ -537,7 +544,13 @@ Friend Class clsMultiling
                     End If
                     DlgT.Close()
                     DlgT = Nothing
-                    SelektCtl.Text = De_ms
+                    If Not IsNothing(SelektSpalte) Then
+                        SelektSpalte.Text = De_ms
+                    ElseIf Not IsNothing(SelektKnopf) Then
+                        SelektKnopf.Text = De_ms
+                    Else
+                        SelektCtl.Text = De_ms
+                    End If
                 End If
             End If
         End If

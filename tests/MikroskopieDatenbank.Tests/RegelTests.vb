@@ -115,6 +115,8 @@ Public Class RegelTests
         Assert.Equal("Hallo", Mu.TransText("Hallo"))
         Dim Id As Integer = Mu.GetTextID("Hallo")
         Assert.True(Id > 0)
+        ' ohne Übersetzung (NULL) der deutsche Text
+        Assert.Equal("Hallo", Mu.GetText(Id, 1))
         pp.ConSys.ExecuteNQ("UPDATE Multiling SET T1 = 'Hello' WHERE Text_ID = " & Id & ";")
         Assert.Equal("Hello", Mu.TransText("Hallo"))
         Assert.Equal("Hello", Mu.GetText(Id, 1))
