@@ -258,8 +258,9 @@ Partial Public Class FrmMikroskopieDatenbank
 
     Private Sub FrmMikroskopieDatenbank_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' A copy that Initialisierung refused has no pp and leaves Mikro.ini alone.
-        If IsNothing(pp) Then Exit Sub
+        ' A copy that Initialisierung refused has no pp, and a failed start leaves NoEvents set:
+        ' both leave Mikro.ini alone.
+        If IsNothing(pp) Or NoEvents Then Exit Sub
         If rbMonat.Checked Then
             PubListselect = 0
         ElseIf rbJahr.Checked Then

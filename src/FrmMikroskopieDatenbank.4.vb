@@ -274,6 +274,7 @@ Partial Public Class FrmMikroskopieDatenbank
 #Region "Drucken"
 
     Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+        Dim bm As New Printing.PrintDocument
         Try
             ' The printout is a screenshot of TabPage1, so the buttons are hidden first to keep
             ' them off the page.
@@ -287,13 +288,15 @@ Partial Public Class FrmMikroskopieDatenbank
             btnLast.Visible = False
             btnNext.Visible = False
             btnEnd.Visible = False
-            Dim bm As New Printing.PrintDocument
             bm.DefaultPageSettings.Landscape = True
 
             AddHandler bm.PrintPage, AddressOf p_PrintPage
 
             bm.Print()
-            'CleanUp
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            'CleanUp, also after a failed print
             bm.Dispose()
             btnClose.Visible = True
             btnPrint.Visible = True
@@ -305,7 +308,6 @@ Partial Public Class FrmMikroskopieDatenbank
             btnLast.Visible = True
             btnNext.Visible = True
             btnEnd.Visible = True
-        Catch
         End Try
     End Sub
     Private Sub p_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs)
@@ -414,6 +416,7 @@ Partial Public Class FrmMikroskopieDatenbank
             ' stops with the save-error text.
             MyFStream = New System.IO.FileStream(Text, System.IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.None)
         Catch
+            pp.ConDB.ReaderClos(OEDR)
             lblEndText.Text = Texte(14) 'Fehler beim Speichern
             lblEndText.ForeColor = Color.Red
             lblEndText.Visible = True
