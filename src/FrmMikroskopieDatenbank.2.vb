@@ -548,21 +548,25 @@ Partial Public Class FrmMikroskopieDatenbank
         Me.lblAnzbilder.Text = ""
         Me.lblAnzbilderAuswahl.Text = ""
         Me.PictureBox1.Image = Nothing
+        Me.PictureBox1.Tag = Nothing
         Me.lblP1.Text = ""
         Me.lblP1.Tag = Nothing
 
 
         Me.PictureBox2.Image = Nothing
+        Me.PictureBox2.Tag = Nothing
         Me.lblP2.Text = ""
         Me.lblP2.Tag = Nothing
 
 
         Me.PictureBox3.Image = Nothing
+        Me.PictureBox3.Tag = Nothing
         Me.lblP3.Text = ""
         Me.lblP3.Tag = Nothing
 
 
         Me.PictureBox4.Image = Nothing
+        Me.PictureBox4.Tag = Nothing
         Me.lblP4.Text = ""
         Me.lblP4.Tag = Nothing
 

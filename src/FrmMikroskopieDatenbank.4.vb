@@ -32,15 +32,19 @@ Partial Public Class FrmMikroskopieDatenbank
         If (OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK) Then
             ' Clears all four previews and labels before the new selection replaces the list.
             PictureBox1.Image = ImgObj
+            PictureBox1.Tag = Nothing
             lblP1.Text = ""
             lblP1.Tag = Nothing
             PictureBox2.Image = ImgObj
+            PictureBox2.Tag = Nothing
             lblP2.Text = ""
             lblP2.Tag = Nothing
             PictureBox3.Image = ImgObj
+            PictureBox3.Tag = Nothing
             lblP3.Text = ""
             lblP3.Tag = Nothing
             PictureBox4.Image = ImgObj
+            PictureBox4.Tag = Nothing
             lblP4.Text = ""
             lblP4.Tag = Nothing
             ' A new selection discards the previous picture list instead of adding to it.
