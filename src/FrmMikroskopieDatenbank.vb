@@ -1,6 +1,3 @@
-#Region " Namespace ""Mikroskopie_Datenbank"" "
-
-#Region " Class ""FrmMikroskopieDatenbank"" "
 Partial Public Class FrmMikroskopieDatenbank
     Inherits System.Windows.Forms.Form
 
@@ -2076,6 +2073,3 @@ Partial Public Class FrmMikroskopieDatenbank
 #End Region
 
 End Class
-#End Region
-
-#End Region
