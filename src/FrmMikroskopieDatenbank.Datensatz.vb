@@ -436,14 +436,14 @@ Partial Public Class FrmMikroskopieDatenbank
         ' With Nummernkreis below 2, a forced number is used only if it is numeric and is
         ' otherwise ignored without a message. From 2 upwards any trimmed text is used.
         If Me.tbxErzwingen.Text <> "" Then
-            If pp.Nummernkreis < 2 Then
+            If pp.Nummernkreis < nummernkreise.Kreis_Prüfen Then
                 If IsNumeric(Me.tbxErzwingen.Text) Then obj.ObjektNr = Me.tbxErzwingen.Text.Trim
             Else
                 obj.ObjektNr = Me.tbxErzwingen.Text.Trim
             End If
         End If
         ' In Nummernkreis 2 a number is mandatory, so saving with an empty number stops here.
-        If pp.Nummernkreis = 2 Then
+        If pp.Nummernkreis = nummernkreise.Kreis_Prüfen Then
             If obj.ObjektNr.Trim = "" Then
                 ErrorProvider1.SetError(Me.tbxErzwingen, Texte(11))
                 tbxErzwingen.Focus()
@@ -537,7 +537,7 @@ Partial Public Class FrmMikroskopieDatenbank
         neu()
         ' In Nummernkreis 2 focus goes to the forced number field, because btnSave rejects an
         ' empty number there.
-        If pp.Nummernkreis = 2 Then
+        If pp.Nummernkreis = nummernkreise.Kreis_Prüfen Then
             tbxErzwingen.Focus()
         Else
             Me.tbxBezeichnung.Focus()

@@ -102,7 +102,7 @@ Partial Public Class FrmMikroskopieDatenbank
     Private Sub tbxErzwingen_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbxErzwingen.KeyPress
         ' In mode 2 (free numbering) any character is allowed. Modes 0 and 1 accept only digits
         ' and Backspace.
-        If pp.Nummernkreis >= 2 Then Exit Sub
+        If pp.Nummernkreis >= nummernkreise.Kreis_Prüfen Then Exit Sub
         If (e.KeyChar >= "0" And e.KeyChar <= "9" Or e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Back)) Then Exit Sub
         e.Handled = True
     End Sub
@@ -155,7 +155,7 @@ Partial Public Class FrmMikroskopieDatenbank
         ' SetzeSpeichermodus and the mode check in tbxErzwingen_KeyPress.
         Select Case True
             Case rbFrei.Checked = True
-                pp.Nummernkreis = 2
+                pp.Nummernkreis = nummernkreise.Kreis_Prüfen
             Case rbDate.Checked = True
                 pp.Nummernkreis = 1
             Case rbLdNum.Checked = True
@@ -171,7 +171,7 @@ Partial Public Class FrmMikroskopieDatenbank
                 rbLdNum.Checked = True
             Case 1
                 rbDate.Checked = True
-            Case 2
+            Case nummernkreise.Kreis_Prüfen
                 rbFrei.Checked = True
         End Select
     End Sub

@@ -132,8 +132,8 @@ Module StartModul
                 End If
                 pp.Nummernkreis = Fl.INIGetInt(PubIniDateiName, "Nummernkreis", "Nummer")
                 ' Values above 2 are capped at 2; 1 is the automatic numbering used as default.
-                If pp.Nummernkreis > 2 Then
-                    pp.Nummernkreis = 2
+                If pp.Nummernkreis > nummernkreise.Kreis_Prüfen Then
+                    pp.Nummernkreis = nummernkreise.Kreis_Prüfen
                 End If
                 'Ort des Abspeicherns wird ermittelt
                 pp.PicturesIntern = Fl.INIGetBool(PubIniDateiName, "Pictures", "Intern")

@@ -241,9 +241,9 @@ Public Class clsObjekt
     '''  Insert- oder UpDate-Part entscheiden
     ''' </remarks>
     Public Sub Save()
-        If mObjektNr = "" And pp.Nummernkreis < 2 Then
+        If mObjektNr = "" And pp.Nummernkreis < nummernkreise.Kreis_Prüfen Then
             mObjektNr = Me.CreateNewNummer
-        ElseIf mObjektNr = "" And pp.Nummernkreis = 2 Then
+        ElseIf mObjektNr = "" And pp.Nummernkreis = nummernkreise.Kreis_Prüfen Then
             Exit Sub
         End If
         ' A loaded record is updated under its ID, even with a changed number. A new one whose

@@ -55,55 +55,55 @@ Public Class frmExif
             ListItm.SubItems.Add(str)
 
             For Each myPropertyItem In myImage.PropertyItems
-                Select Case myPropertyItem.Id.ToString
-                    Case 271
+                Select Case myPropertyItem.Id
+                    Case ExifTagEnum.Make
                         ListItm = lvProp.Items.Add("Producer")
                         ' These text values end with a null byte, which Len - 1 drops.
                         ' Encoding.Default is the system ANSI code page.
                         ListItm.SubItems.Add(Ascii.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
-                    Case 272
+                    Case ExifTagEnum.Model
                         ListItm = lvProp.Items.Add("Model")
                         ListItm.SubItems.Add(Ascii.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
-                    Case 282
+                    Case ExifTagEnum.XResolution
                         ListItm = lvProp.Items.Add("X Resolution")
                         ' The value shown comes from the image's DPI, not the tag bytes.
                         str = myImage.HorizontalResolution
                         ListItm.SubItems.Add(str)
-                    Case 283
+                    Case ExifTagEnum.YResolution
                         ListItm = lvProp.Items.Add("Y Resolution")
                         str = myImage.VerticalResolution
                         ListItm.SubItems.Add(str)
-                    Case 305
+                    Case ExifTagEnum.Software
                         ListItm = lvProp.Items.Add("Software")
                         ListItm.SubItems.Add(Ascii.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
-                    Case CInt(306)
+                    Case ExifTagEnum.DateTime
                         ListItm = lvProp.Items.Add("Date Time")
                         ListItm.SubItems.Add(Ascii.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
 
-                    Case CInt(33437)
+                    Case ExifTagEnum.FNumber
                         ListItm = lvProp.Items.Add("Aperture")
                         ' Numerator at byte 0 over the denominator at byte 4, each read as 16 bits
                         ' and shown in the current culture, so 28/10 shows as "2,8" and 4/1 as "4".
                         i = BitConverter.ToInt16(myPropertyItem.Value, 0)
                         str = Math.Round(i / BitConverter.ToInt16(myPropertyItem.Value, 4), 1).ToString
                         ListItm.SubItems.Add(str)
-                    Case CInt(34855)
+                    Case ExifTagEnum.ISOSpeedRatings
                         ListItm = lvProp.Items.Add("ISO")
                         i = BitConverter.ToInt16(myPropertyItem.Value, 0)
                         str = i.ToString
                         ListItm.SubItems.Add(str)
 
-                    Case CInt(36867)
+                    Case ExifTagEnum.DateTimeOriginal
                         ListItm = lvProp.Items.Add("Date Time Original")
                         ListItm.SubItems.Add(Ascii.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
-                    Case CInt(37386)
+                    Case ExifTagEnum.FocalLength
                         ListItm = lvProp.Items.Add("Focal Length")
                         ' Numerator over denominator, stored in an Integer, so 185/10 gives 18.5,
                         ' which rounds to 18.
                         i = BitConverter.ToInt16(myPropertyItem.Value, 0) / BitConverter.ToInt16(myPropertyItem.Value, 4)
                         str = i.ToString
                         ListItm.SubItems.Add(str)
-                    Case CInt(33434)
+                    Case ExifTagEnum.ExposureTime
                         ListItm = lvProp.Items.Add("Exposure Time")
                         ' The numerator is at byte 0 and the denominator at byte 4, each read as
                         ' 16 bits. A denominator of 10 is shown as a decimal, e.g. 5/10 as 0.5 in
