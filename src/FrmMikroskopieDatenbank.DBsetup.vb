@@ -101,10 +101,7 @@ Partial Public Class FrmMikroskopieDatenbank
             ' Wenn Sie Tabellen angelegt hätten
             ' Inhalte aus der Objekttabelle kopieren
             If obTBL = True Then
-                Dim Text As String = ""
-
                 sSQL = "SELECT ID, Link1,Link2,Link3,Link4 FROM Objekte;"
-                Text = ""
 
                 dr = StartModul.pp.ConDB.ReaderRead(sSQL)
 
@@ -262,13 +259,11 @@ Partial Public Class FrmMikroskopieDatenbank
     ''' L.Tag must hold the string handed to the EXIF form. A label without a Tag shows nothing.
     ''' </summary>
     Private Sub ZeigExif(ByVal L As Label)
-        Dim Text As String
         Dim ExifForm As frmExif
         ' EXIF anzeigen
         If Not IsNothing(L.Tag) Then
-            Text = CStr(L.Tag)
             ExifForm = New frmExif
-            ExifForm.StarteEXIF(Text)
+            ExifForm.StarteEXIF(CStr(L.Tag))
             ExifForm.Dispose()
         End If
     End Sub

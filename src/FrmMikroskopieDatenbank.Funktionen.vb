@@ -28,22 +28,21 @@ Partial Public Class FrmMikroskopieDatenbank
         OpenFileDialog1.Filter = FilterString
         OpenFileDialog1.Multiselect = True
         OpenFileDialog1.RestoreDirectory = True
-        Dim ImgObj As Drawing.Image = Nothing
         If (OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK) Then
             ' Clears all four previews and labels before the new selection replaces the list.
-            PictureBox1.Image = ImgObj
+            PictureBox1.Image = Nothing
             PictureBox1.Tag = Nothing
             lblP1.Text = ""
             lblP1.Tag = Nothing
-            PictureBox2.Image = ImgObj
+            PictureBox2.Image = Nothing
             PictureBox2.Tag = Nothing
             lblP2.Text = ""
             lblP2.Tag = Nothing
-            PictureBox3.Image = ImgObj
+            PictureBox3.Image = Nothing
             PictureBox3.Tag = Nothing
             lblP3.Text = ""
             lblP3.Tag = Nothing
-            PictureBox4.Image = ImgObj
+            PictureBox4.Image = Nothing
             PictureBox4.Tag = Nothing
             lblP4.Text = ""
             lblP4.Tag = Nothing
@@ -259,8 +258,7 @@ Partial Public Class FrmMikroskopieDatenbank
     End Sub
 
     Private Function CRLVRaus(ByVal T As String) As String
-        Dim S As String = T.Replace(vbCrLf, " ").Replace(vbLf, " ")
-        Return S
+        Return T.Replace(vbCrLf, " ").Replace(vbLf, " ")
     End Function
 
     Private Sub tbxSuchtext_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbxSuchtext.KeyPress
@@ -342,7 +340,6 @@ Partial Public Class FrmMikroskopieDatenbank
     End Sub
 
     Private Sub btmFertig_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btmFertig.Click
-        Dim Erfolgreich As Boolean = True
         SelectTeil = CreateSelectString()
         If SelectTeil = "" Then
             ErrorProvider1.SetError(gbSelect, Texte(15))
@@ -646,9 +643,7 @@ Partial Public Class FrmMikroskopieDatenbank
     Private Sub ZeigLinkListe(ByVal ObjektID As Integer)
         lvLinkListe.BeginUpdate()
         lvLinkListe.Items.Clear()
-        Dim str As String
         Dim Buch As ListViewGroup = Nothing
-        str = ""
         LL = New clsLinkListCol(ObjektID)
         Dim LIT As ListViewItem
 

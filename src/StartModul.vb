@@ -250,8 +250,6 @@ Module StartModul
     ''' <returns>Verkleinertes Bild</returns>
     ''' <remarks>Bild wird proportional verkleinert wenn nicht stretch gesetzt ist</remarks>
     Public Function AutoSizeImage(ByVal oBitmap As Image, ByVal maxWidth As Integer, ByVal maxHeight As Integer, Optional ByVal bStretch As Boolean = False) As Image
-        Dim intOriginalWidth As Integer
-        Dim intOriginalHeight As Integer
         Dim originalAspect As Single
         Dim newAspect As Single
         Dim intNewWidth As Integer

@@ -60,16 +60,11 @@ Friend Class clsMultiling
 
     Friend Function TransText(ByVal GermanText As String) As String
 
-        Dim Text As String = GermanText
-        Dim tTranslateText As String = ""
-
-        If (getSprache = 0) And ((pp.SystemSpracheNummer = 0) Or (getSprache = 0)) Then Return Text
+        If (getSprache = 0) And ((pp.SystemSpracheNummer = 0) Or (getSprache = 0)) Then Return GermanText
 
         TranslateIn = getSprache()
 
-        tTranslateText = TranslateText(Text)
-
-        Return tTranslateText
+        Return TranslateText(GermanText)
 
     End Function
 
@@ -124,7 +119,6 @@ Friend Class clsMultiling
             dt = mCon.ReaderRead(SQL)
 
             While dt.Read
-                Dim ScText As String = mCon.GetString(0, dt)
                 DE_Text = mCon.GetString(0, dt)
                 retname = mCon.GetString(1, dt)
                 If retname = "" Then retname = DE_Text
@@ -713,8 +707,7 @@ Public Class ClsProgrammParameter
         ' For "de-DE", InStr returns 3 (1-based), so Substring(3, 2) gives "DE" and Substring(0,
         ' 2) gives "de". A culture name without a hyphen makes the second length -1, which throws.
         mNationKurzZeichen = cInfo.Substring(InStr(cInfo, "-"), 2)
-        Dim TempStr As String = cInfo.Substring(0, InStr(cInfo, "-") - 1)
-        mSystemSpracheWindows = TempStr.ToUpper()
+        mSystemSpracheWindows = cInfo.Substring(0, InStr(cInfo, "-") - 1).ToUpper()
         mSystemSpracheNummer = mSprachen.GetNummerFromKurzForm(mSystemSpracheWindows)
     End Sub
 
@@ -725,7 +718,6 @@ Public Class ClsProgrammParameter
     Friend Sub MakeSystemSpracheDisplay()
 
         Dim mSpr As clsSprache
-        Dim Dummy As String = ""
         For Each mSpr In mSprachen
             mSpr.NameDisplay = Mu.TransText(mSpr.NameDeutsch)
             If mSpr.Nummer = mSystemSpracheNummer Then

@@ -77,8 +77,6 @@ Public Class clsFlexScreen
 
     Public Sub ControlsStore(ByVal Width As Integer, ByVal Height As Integer, ByRef Ctrls As Control.ControlCollection)
 
-        Dim tWidth As Integer = Width
-        Dim tHeight As Integer = Height
         Dim fxc As Flexctrl
         Dim ct As Control
 
@@ -89,17 +87,17 @@ Public Class clsFlexScreen
                 ' Each value is a window dimension divided by a control dimension. For example,
                 ' height 600 and Top 150 give 4, and a later height of 900 restores Top as 225. A
                 ' zero divisor yields Infinity, which restores as 0.
-                .Top = tHeight / ct.Top
-                .Left = tWidth / ct.Left
-                .Width = tWidth / ct.Width
-                .Height = tHeight / ct.Height
-                .FontSize = tHeight / ct.Font.Size
+                .Top = Height / ct.Top
+                .Left = Width / ct.Left
+                .Width = Width / ct.Width
+                .Height = Height / ct.Height
+                .FontSize = Height / ct.Font.Size
                 .Ctrl = ct
             End With
 
             ' Nested controls are stored against the same window size, so every control scales
             ' with the window, not with its parent.
-            ControlsStore(tWidth, tHeight, ct.Controls)
+            ControlsStore(Width, Height, ct.Controls)
 
         Next
 

@@ -276,7 +276,7 @@ Public Class clsObjekt
                         If tmp.ToString.Length > 4 Then
                             tmp = CInt(tmp.ToString.Substring(4)) + 1
                         Else
-                            tmp = CInt(tmp.ToString) + 1
+                            tmp = tmp + 1
                         End If
                     Else
                         tmp = 1
@@ -309,8 +309,7 @@ Public Class clsObjekt
                 Dim tstr As String = MyCon.ExecuteSCString(sqlstr)
                 Dim n As Integer
                 If IsNumeric(tstr) Then
-                    n = CInt(tstr)
-                    n = CInt(n.ToString) + 1
+                    n = CInt(tstr) + 1
                 ElseIf tstr.Length > 0 Then
                     'nicht numerischer Wert im Feld
                     'letzte Zahlenangaben darauf prüfen
