@@ -105,9 +105,9 @@ Partial Public Class FrmMikroskopieDatenbank
         If TabControl1.SelectedTab Is TabPage2 Then
             ListeLaden()
             If cbxSucheSpeichern.Checked = True And Me.tbxSuchtext.Text.Trim <> "" Then Suchen()
-            ' f_mark stays True after the first visit, so the selection stored in the INI file is
-            ' restored only the first time the list tab opens.
-            If f_mark = False Then
+            ' f_ListeGeoeffnet stays True after the first visit, so the selection stored in the INI
+            ' file is restored only the first time the list tab opens.
+            If f_ListeGeoeffnet = False Then
                 If Me.ListView1.Items.Count > 0 Then
                     Dim Pos As Integer = Fl.INIGetInt(PubIniDateiName, "ListSelect", "SelectedItem")
                     ' The stored position may be out of range for the current list, so it is
@@ -118,7 +118,7 @@ Partial Public Class FrmMikroskopieDatenbank
                     End If
                 End If
             End If
-            f_mark = True
+            f_ListeGeoeffnet = True
         Else
             ' Leaving the list tab empties the list, and it is reloaded each time the tab is shown
             ' again.
@@ -190,12 +190,12 @@ Partial Public Class FrmMikroskopieDatenbank
     End Function
 
     Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
-        Dim id As String = ""
+        Dim Nummer As String = ""
         If (Me.ListView1.SelectedItems IsNot Nothing) AndAlso (ListView1.SelectedItems.Count > 0) Then
-            id = Me.ListView1.SelectedItems(0).Text
-            If id <> "" Then
+            Nummer = Me.ListView1.SelectedItems(0).Text
+            If Nummer <> "" Then
                 Me.TabControl1.SelectedTab = TabPage1
-                obj.GetDataItem(id)
+                obj.GetDataItem(Nummer)
                 ZeigeDaten()
             End If
         End If
@@ -305,17 +305,17 @@ Partial Public Class FrmMikroskopieDatenbank
         ' loading for every picture after it.
         Try
             Dim bmp As Bitmap
-            Dim imgsize As Image
+            Dim Vorschau As Image
             For Each item As cBild In Pictures
                 Using fs As New FileStream(item.FullName, IO.FileMode.Open)
                     bmp = New Bitmap(fs)
                 End Using
                 ' Every thumbnail is scaled to PictureBox1's size, including those shown in boxes
                 ' 2 to 4.
-                imgsize = AutoSizeImage(bmp, PictureBox1.Width, PictureBox1.Height, False)
-                item.Bild = imgsize
+                Vorschau = AutoSizeImage(bmp, PictureBox1.Width, PictureBox1.Height, False)
+                item.Bild = Vorschau
                 ' A picture that needs no scaling is its own thumbnail and stays.
-                If imgsize IsNot bmp Then bmp.Dispose()
+                If Vorschau IsNot bmp Then bmp.Dispose()
             Next
 
         Catch ex As Exception
@@ -362,27 +362,27 @@ Partial Public Class FrmMikroskopieDatenbank
                 End If
                 ' Coordinates are shown only when both X and Y are above 0.
                 If Pic.X > 0 And Pic.Y > 0 Then
-                    Me.lblP1.Text = "X: " & Pic.X.ToString & " Y: " & pic.Y.ToString & vbNewLine & Pic.Name
+                    Me.lblP1.Text = "X: " & Pic.X.ToString & " Y: " & Pic.Y.ToString & vbNewLine & Pic.Name
                 Else
                     Me.lblP1.Text = Pic.Name
                 End If
 
-                lblP1.Tag = pic.FullName
+                lblP1.Tag = Pic.FullName
                 If Pictures.Count > 1 Then
                     Pic = Pictures(BildZeiger + 1)
-                    Me.PictureBox2.Image = pic.Bild
+                    Me.PictureBox2.Image = Pic.Bild
                     Me.PictureBox2.Tag = Pic
                     If Pic.Objektiv <> "" Or Pic.Kamera <> "" Then
                         ToolTip1.SetToolTip(Me.lblP2, Pic.Objektiv & " " & Pic.Kamera)
                     Else
                         ToolTip1.SetToolTip(Me.lblP2, "")
                     End If
-                    If Pic.X > 0 And pic.Y > 0 Then
+                    If Pic.X > 0 And Pic.Y > 0 Then
                         Me.lblP2.Text = "X: " & Pic.X.ToString & " Y: " & Pic.Y.ToString & vbNewLine & Pic.Name
                     Else
                         Me.lblP2.Text = Pic.Name
                     End If
-                    lblP2.Tag = pic.FullName
+                    lblP2.Tag = Pic.FullName
                     If Pictures.Count > 2 Then
                         Pic = Pictures(BildZeiger + 2)
                         Me.PictureBox3.Image = Pic.Bild

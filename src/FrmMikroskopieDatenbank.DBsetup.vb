@@ -10,7 +10,7 @@ Partial Public Class FrmMikroskopieDatenbank
     Dim ctexte As clsTexteCol
     Dim ctext As clsTexte
     Dim sucht As Boolean = False
-    Dim f_mark As Boolean = False
+    Dim f_ListeGeoeffnet As Boolean = False
     Dim FL_Liste_laden As Boolean = False
 
     ''' <summary>
@@ -27,9 +27,9 @@ Partial Public Class FrmMikroskopieDatenbank
         Dim obTBL As Boolean
         Dim sSQL As String
         Dim dr As OleDbDataReader
-        Dim Hist As New List(Of Hilfsliste)
+        Dim Puffer As New List(Of Hilfsliste)
         Dim Link As String
-        Dim LinkID As Hilfsliste
+        Dim Eintrag As Hilfsliste
         Dim sTbl As DataTable
 
         ' prüft ob die Spalten existieren ,  sonst einfügen
@@ -105,7 +105,7 @@ Partial Public Class FrmMikroskopieDatenbank
 
                 dr = StartModul.pp.ConDB.ReaderRead(sSQL)
 
-                ' Every link is buffered in Hist and the reader is closed before any insert, so no
+                ' Every link is buffered in Puffer and the reader is closed before any insert, so no
                 ' command runs while the reader is still open.
                 Do While dr.Read
                     With StartModul.pp.ConDB
@@ -113,51 +113,51 @@ Partial Public Class FrmMikroskopieDatenbank
                         ' A Nothing string compares equal to "" in VB, so null links are skipped
                         ' as well.
                         If Link <> "" Then
-                            LinkID = New Hilfsliste
-                            LinkID.ID = .GetInt(0, dr)
-                            LinkID.Text = Link
-                            LinkID.Bemerkung = "Link1"
-                            Hist.Add(LinkID)
+                            Eintrag = New Hilfsliste
+                            Eintrag.ID = .GetInt(0, dr)
+                            Eintrag.Text = Link
+                            Eintrag.Bemerkung = "Link1"
+                            Puffer.Add(Eintrag)
                         End If
 
                         Link = .GetString(2, dr)
                         If Link <> "" Then
-                            LinkID = New Hilfsliste
-                            LinkID.ID = .GetInt(0, dr)
-                            LinkID.Text = Link
-                            LinkID.Bemerkung = "Link2"
-                            Hist.Add(LinkID)
+                            Eintrag = New Hilfsliste
+                            Eintrag.ID = .GetInt(0, dr)
+                            Eintrag.Text = Link
+                            Eintrag.Bemerkung = "Link2"
+                            Puffer.Add(Eintrag)
                         End If
 
                         Link = .GetString(3, dr)
                         If Link <> "" Then
-                            LinkID = New Hilfsliste
-                            LinkID.ID = .GetInt(0, dr)
-                            LinkID.Text = Link
-                            LinkID.Bemerkung = "Link3"
-                            Hist.Add(LinkID)
+                            Eintrag = New Hilfsliste
+                            Eintrag.ID = .GetInt(0, dr)
+                            Eintrag.Text = Link
+                            Eintrag.Bemerkung = "Link3"
+                            Puffer.Add(Eintrag)
                         End If
 
                         Link = .GetString(4, dr)
                         If Link <> "" Then
-                            LinkID = New Hilfsliste
-                            LinkID.ID = .GetInt(0, dr)
-                            LinkID.Text = Link
-                            LinkID.Bemerkung = "Link4"
-                            Hist.Add(LinkID)
+                            Eintrag = New Hilfsliste
+                            Eintrag.ID = .GetInt(0, dr)
+                            Eintrag.Text = Link
+                            Eintrag.Bemerkung = "Link4"
+                            Puffer.Add(Eintrag)
                         End If
                     End With
                 Loop
                 StartModul.pp.ConDB.ReaderClos(dr)
 
-                If Hist.Count > 0 Then
-                    For Each LinkID In Hist
+                If Puffer.Count > 0 Then
+                    For Each Eintrag In Puffer
                         ' Each buffered link becomes one row, with its source column name in
                         ' LinkBemerkung and an empty LinkGruppe. An object with ID 7 and only
                         ' Link1 and Link3 filled gives two rows: (7, "Link1", "", text) and (7,
                         ' "Link3", "", text).
                         sSQL = "INSERT INTO LinkList (ObjektID,LinkBemerkung,LinkGruppe,LinkText) VALUES({#},{$},{$},{$});"
-                        sSQL = StartModul.pp.ConDB.ImplantSQL(sSQL, LinkID.ID, LinkID.Bemerkung, "", LinkID.Text)
+                        sSQL = StartModul.pp.ConDB.ImplantSQL(sSQL, Eintrag.ID, Eintrag.Bemerkung, "", Eintrag.Text)
                         StartModul.pp.ConDB.ExecuteNQ(sSQL)
                     Next
                 End If

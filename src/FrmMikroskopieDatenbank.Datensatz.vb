@@ -36,7 +36,7 @@ Partial Public Class FrmMikroskopieDatenbank
     ''' <summary>
     ''' Verhindert mehrfach auslösen von Speichern
     ''' </summary>
-    Dim p As Boolean
+    Dim SpeichernLäuft As Boolean
 
     Public Sub New()
 
@@ -59,8 +59,7 @@ Partial Public Class FrmMikroskopieDatenbank
 
             FlexScreen.ControlsReplace(Me)
 
-            ' screenCnt holds the value of the "Top" key.
-            Dim screenCnt As Integer = Fl.INIGetInt(PubIniDateiName, "Window", "Top")
+            Dim screenT As Integer = Fl.INIGetInt(PubIniDateiName, "Window", "Top")
             Dim screenL As Integer = Fl.INIGetInt(PubIniDateiName, "Window", "Left")
             Dim screenH As Integer = Fl.INIGetInt(PubIniDateiName, "Window", "Height")
             Dim screenW As Integer = Fl.INIGetInt(PubIniDateiName, "Window", "Width")
@@ -69,7 +68,7 @@ Partial Public Class FrmMikroskopieDatenbank
             ' values, Top and Left included, are ignored and the designer bounds stay.
             If screenW > 0 And screenH > 0 Then
                 Me.StartPosition = FormStartPosition.Manual
-                Me.Top = screenCnt
+                Me.Top = screenT
                 Me.Left = screenL
                 Me.Height = screenH
                 Me.Width = screenW
@@ -220,15 +219,15 @@ Partial Public Class FrmMikroskopieDatenbank
             End If
 
             Dim txt As String
-            Dim Ccnt As Integer
+            Dim Spaltenbreite As Integer
             Dim w As ColumnHeader
             For Each w In ListView1.Columns
                 txt = w.Text
                 ' Saved widths are keyed by column header text, as written in FormClosing. A
                 ' stored 0 keeps the computed width.
-                Ccnt = Fl.INIGetInt(PubIniDateiName, "ListViewColumn", txt)
-                If Ccnt <> 0 Then
-                    w.Width = Ccnt
+                Spaltenbreite = Fl.INIGetInt(PubIniDateiName, "ListViewColumn", txt)
+                If Spaltenbreite <> 0 Then
+                    w.Width = Spaltenbreite
                 End If
             Next
 
@@ -299,12 +298,12 @@ Partial Public Class FrmMikroskopieDatenbank
         Fl.INISetValue(PubIniDateiName, "Window", "Height", CStr(Me.Height))
         Fl.INISetValue(PubIniDateiName, "Window", "Width", CStr(Me.Width))
         Dim txt As String
-        Dim Ccnt As Integer
+        Dim Spaltenbreite As Integer
 
         For Each w As ColumnHeader In ListView1.Columns
             txt = w.Text
-            Ccnt = w.Width
-            Fl.INISetValue(PubIniDateiName, "ListViewColumn", txt, CStr(Ccnt))
+            Spaltenbreite = w.Width
+            Fl.INISetValue(PubIniDateiName, "ListViewColumn", txt, CStr(Spaltenbreite))
         Next
         Dim t As Integer = TabControl1.SelectedIndex
         Fl.INISetValue(PubIniDateiName, "Tab", "SelectedIndex", t.ToString)
@@ -424,13 +423,13 @@ Partial Public Class FrmMikroskopieDatenbank
             btnSave.Enabled = True
             Exit Sub
         End If
-        ' Guards against a second save while one is running. Each early exit after p is set must
-        ' reset p and the cursor.
-        If p Then
+        ' Guards against a second save while one is running. Each early exit after SpeichernLäuft is
+        ' set must reset SpeichernLäuft and the cursor.
+        If SpeichernLäuft Then
             btnSave.Enabled = True
             Exit Sub
         End If
-        p = True
+        SpeichernLäuft = True
         Cursor.Current = Cursors.WaitCursor
         ErrorProvider1.SetError(Me.tbxErzwingen, "")
         ' With Nummernkreis below 2, a forced number is used only if it is numeric and is
@@ -447,7 +446,7 @@ Partial Public Class FrmMikroskopieDatenbank
             If obj.ObjektNr.Trim = "" Then
                 ErrorProvider1.SetError(Me.tbxErzwingen, Texte(11))
                 tbxErzwingen.Focus()
-                p = False
+                SpeichernLäuft = False
                 btnSave.Enabled = True
                 Cursor.Current = Cursors.Default
                 Exit Sub
@@ -459,7 +458,7 @@ Partial Public Class FrmMikroskopieDatenbank
                 ' Only Yes goes on with a number that already exists. No and Cancel both abort
                 ' without saving.
                 If MessageBox.Show(s, Texte(6), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.Yes Then
-                    p = False
+                    SpeichernLäuft = False
                     btnSave.Enabled = True
                     Cursor.Current = Cursors.Default
                     Exit Sub
@@ -493,15 +492,15 @@ Partial Public Class FrmMikroskopieDatenbank
             obj.Images.Clear()
 
 
-            For Each w As String In ListBoxBilder.Items
+            For Each BildName As String In ListBoxBilder.Items
                 Dim itm As clsImage = obj.Images.AddNew()
-                itm.Picture = w
-                For Each fff As cBild In Pictures
-                    If fff.Name = w Then
-                        itm.X = fff.X
-                        itm.Y = fff.Y
-                        itm.Kamera = fff.Kamera
-                        itm.Objektiv = fff.Objektiv
+                itm.Picture = BildName
+                For Each Bild As cBild In Pictures
+                    If Bild.Name = BildName Then
+                        itm.X = Bild.X
+                        itm.Y = Bild.Y
+                        itm.Kamera = Bild.Kamera
+                        itm.Objektiv = Bild.Objektiv
                         Exit For
                     End If
                 Next
@@ -527,7 +526,7 @@ Partial Public Class FrmMikroskopieDatenbank
         Me.tbxErzwingen.Text = ""
         ZeigeDaten()
         Cursor.Current = Cursors.Default
-        p = False
+        SpeichernLäuft = False
         btnSave.Enabled = True
     End Sub
 

@@ -246,7 +246,7 @@ Partial Public Class FrmMikroskopieDatenbank
                     Case 8
                         Selectfeld = "Bemerkung"
                 End Select
-                ' WhereTeil is kept for the export query in CreateSQLString.
+                ' WhereTeil is kept for the export query in ExportSchreiben.
                 WhereTeil = pp.ConDB.ImplantSQL(" WHERE " & Selectfeld & " Like {$}", Suchtext & "%")
                 Sb.Append(WhereTeil)
             End If
@@ -276,7 +276,7 @@ Partial Public Class FrmMikroskopieDatenbank
 #Region "Drucken"
 
     Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
-        Dim bm As New Printing.PrintDocument
+        Dim Druck As New Printing.PrintDocument
         Try
             ' The printout is a screenshot of TabPage1, so the buttons are hidden first to keep
             ' them off the page.
@@ -290,16 +290,16 @@ Partial Public Class FrmMikroskopieDatenbank
             btnLast.Visible = False
             btnNext.Visible = False
             btnEnd.Visible = False
-            bm.DefaultPageSettings.Landscape = True
+            Druck.DefaultPageSettings.Landscape = True
 
-            AddHandler bm.PrintPage, AddressOf p_PrintPage
+            AddHandler Druck.PrintPage, AddressOf Druck_PrintPage
 
-            bm.Print()
+            Druck.Print()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             'CleanUp, also after a failed print
-            bm.Dispose()
+            Druck.Dispose()
             btnClose.Visible = True
             btnPrint.Visible = True
             btnDelete.Visible = True
@@ -312,7 +312,7 @@ Partial Public Class FrmMikroskopieDatenbank
             btnEnd.Visible = True
         End Try
     End Sub
-    Private Sub p_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs)
+    Private Sub Druck_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs)
         Try
             Dim bm As Image = Fl.Screenshot(TabPage1)
             ' Draws a single page; HasMorePages is left false.
@@ -351,7 +351,7 @@ Partial Public Class FrmMikroskopieDatenbank
         lblEndText.Visible = True
         ' Refresh makes the progress text visible before the blocking export starts.
         Refresh()
-        CreateSQLString()
+        ExportSchreiben()
     End Sub
 
     Private Function CreateSelectString() As String
@@ -371,7 +371,7 @@ Partial Public Class FrmMikroskopieDatenbank
         End If
     End Function
 
-    Private Sub CreateSQLString()
+    Private Sub ExportSchreiben()
         Dim SQL As String = ""
         Dim tmpString As String
         Dim i As Integer, j As Integer
@@ -380,27 +380,27 @@ Partial Public Class FrmMikroskopieDatenbank
         Dim SWriter As System.IO.StreamWriter = Nothing
         Dim MyFStream As System.IO.FileStream
 
-        Dim Text As String = ""
-        Dim Raute As String = ""
+        Dim DateiName As String = ""
+        Dim Anführung As String = ""
         Dim filter As String = ""
 
         If rbCSV.Checked Then
             filter = "csv files (*.csv)|*.csv|All files (*.*)|*.*"
             Delimiter = ";"
-            Raute = """"
+            Anführung = """"
         ElseIf rbText.Checked Then
             filter = "txt files (*.txt)|*.txt|All files (*.*)|*.*"
             Delimiter = ControlChars.Tab
-            Raute = ""
+            Anführung = ""
         End If
         SaveFileDialog1.Filter = filter
         SaveFileDialog1.FilterIndex = 1
         SaveFileDialog1.RestoreDirectory = True
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Text = SaveFileDialog1.FileName
+            DateiName = SaveFileDialog1.FileName
         End If
-        ' Cancelling the dialog leaves Text empty and ends here, before any query runs.
-        If Text = "" Then Exit Sub
+        ' Cancelling the dialog leaves DateiName empty and ends here, before any query runs.
+        If DateiName = "" Then Exit Sub
 
         ' WhereTeil is set by the last search, so the export covers the same rows as
         ' that search.
@@ -415,7 +415,7 @@ Partial Public Class FrmMikroskopieDatenbank
         Try
             ' FileShare.None locks the file during the export. If it cannot be opened, the export
             ' stops with the save-error text.
-            MyFStream = New System.IO.FileStream(Text, System.IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.None)
+            MyFStream = New System.IO.FileStream(DateiName, System.IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.None)
         Catch
             pp.ConDB.ReaderClos(OEDR)
             lblEndText.Text = Texte(14) 'Fehler beim Speichern
@@ -445,11 +445,11 @@ Partial Public Class FrmMikroskopieDatenbank
                         ' CSV fields are quoted. Quotes inside a value are removed rather than
                         ' doubled, and the delimiter is replaced by a space, so no field can split
                         ' a row.
-                        If Raute <> "" Then
-                            tmpString = tmpString.Replace(Raute, "")
+                        If Anführung <> "" Then
+                            tmpString = tmpString.Replace(Anführung, "")
                         End If
                         tmpString = tmpString.Replace(Delimiter, " ")
-                        tmpString = Raute & tmpString & Raute
+                        tmpString = Anführung & tmpString & Anführung
                         SWriter.Write(tmpString)
                         ' j is the last column index, so no delimiter follows the last field.
                         If tmpCounter <> j Then
@@ -473,11 +473,11 @@ Partial Public Class FrmMikroskopieDatenbank
                         tmpString = CRLVRaus(tmpString)
                     End If
 
-                    If Raute <> "" Then
-                        tmpString = tmpString.Replace(Raute, "")
+                    If Anführung <> "" Then
+                        tmpString = tmpString.Replace(Anführung, "")
                     End If
                     tmpString = tmpString.Replace(Delimiter, " ")
-                    tmpString = Raute & tmpString & Raute
+                    tmpString = Anführung & tmpString & Anführung
                     SWriter.Write(tmpString)
                     If Spalte <> j Then
                         SWriter.Write(Delimiter)
@@ -643,7 +643,7 @@ Partial Public Class FrmMikroskopieDatenbank
     Private Sub ZeigLinkListe(ByVal ObjektID As Integer)
         lvLinkListe.BeginUpdate()
         lvLinkListe.Items.Clear()
-        Dim Buch As ListViewGroup = Nothing
+        Dim Gruppe As ListViewGroup = Nothing
         LL = New clsLinkListCol(ObjektID)
         Dim LIT As ListViewItem
 
@@ -652,11 +652,11 @@ Partial Public Class FrmMikroskopieDatenbank
             LIT.SubItems.Add(L.LinkText)
             LIT.Tag = L
             ' Groups are keyed by the group name, so links with the same name share one group.
-            Buch = lvLinkListe.Groups(L.LinkGruppe)
-            If Buch Is Nothing Then
-                Buch = lvLinkListe.Groups.Add(L.LinkGruppe, L.LinkGruppe)
+            Gruppe = lvLinkListe.Groups(L.LinkGruppe)
+            If Gruppe Is Nothing Then
+                Gruppe = lvLinkListe.Groups.Add(L.LinkGruppe, L.LinkGruppe)
             End If
-            LIT.Group = Buch
+            LIT.Group = Gruppe
         Next
         lvLinkListe.EndUpdate()
     End Sub
