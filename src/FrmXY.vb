@@ -1,16 +1,16 @@
 Public Class FrmXY
     Dim OK As Boolean = False
-    Dim BB As cBild
+    Dim mBild As cBild
     Public Function StartrXY(ByVal Obj As String, ByVal Bild As cBild) As Boolean
         lblXYInfo.Text = Obj
         lblBildname.Text = Bild.Name
-        BB = Bild
-        ' NumericUpDown throws for values outside the designer range of ±22000000, so BB.X and
-        ' BB.Y must lie within it.
-        NumericUpDown1.Value = BB.X
-        NumericUpDown2.Value = BB.Y
-        tbxKamera.Text = BB.Kamera
-        tbxObjektiv.Text = BB.Objektiv
+        mBild = Bild
+        ' NumericUpDown throws for values outside the designer range of ±22000000, so mBild.X and
+        ' mBild.Y must lie within it.
+        NumericUpDown1.Value = mBild.X
+        NumericUpDown2.Value = mBild.Y
+        tbxKamera.Text = mBild.Kamera
+        tbxObjektiv.Text = mBild.Objektiv
         ' Returns once a button sets the DialogResult. OK tells the caller whether the values were taken.
         Me.ShowDialog()
         Return OK
@@ -22,10 +22,10 @@ Public Class FrmXY
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         ' Only this button writes back into the shared cBild; cancelling leaves it untouched.
-        BB.X = CInt(NumericUpDown1.Value)
-        BB.Y = CInt(NumericUpDown2.Value)
-        BB.Kamera = tbxKamera.Text
-        BB.Objektiv = tbxObjektiv.Text
+        mBild.X = CInt(NumericUpDown1.Value)
+        mBild.Y = CInt(NumericUpDown2.Value)
+        mBild.Kamera = tbxKamera.Text
+        mBild.Objektiv = tbxObjektiv.Text
         OK = True
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub

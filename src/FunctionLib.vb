@@ -35,12 +35,12 @@ Public Class FunctionLib
     Friend Function INIGetValueBool(ByVal IniName As String, ByVal Sect As String, ByVal Key As String) As Boolean
         Dim oSt As String
         Dim Tmp As New StringBuilder(255)
-        Dim Value As Integer
+        Dim Length As Integer
         ' Values longer than 254 characters are cut off by the 255-character buffer. The return
         ' value is the copied length, so Substring drops the unused buffer. A missing key or file
         ' gives "" from the empty default.
-        Value = GetPrivateProfileString(Sect, Key, "", Tmp, Tmp.Capacity, IniName)
-        oSt = Tmp.ToString().Substring(0, Value)
+        Length = GetPrivateProfileString(Sect, Key, "", Tmp, Tmp.Capacity, IniName)
+        oSt = Tmp.ToString().Substring(0, Length)
         ' Only "0", "", and "False" in exactly this case give False. Any other text, including
         ' "false" or "no", counts as True.
         If oSt = "0" Or oSt = "" Or oSt = "False" Then
@@ -70,9 +70,9 @@ Public Class FunctionLib
         Dim oSt As String = ""
         'Standartlänge des Wertes
         Dim Tmp As New StringBuilder(255)
-        Dim Value As Integer
-        Value = GetPrivateProfileString(Sect, Key, "", Tmp, Tmp.Capacity, IniName)
-        oSt = Tmp.ToString().Substring(0, Value)
+        Dim Length As Integer
+        Length = GetPrivateProfileString(Sect, Key, "", Tmp, Tmp.Capacity, IniName)
+        oSt = Tmp.ToString().Substring(0, Length)
         ' Double quotes become spaces rather than being removed, so the length stays the same.
         Return (oSt.Replace("""", " "))
     End Function
@@ -81,11 +81,11 @@ Public Class FunctionLib
         Dim ReturnValue As Boolean = False
         Dim Tmp As New StringBuilder(255)
         Dim Value As String = ""
-        Dim Number As Integer = 0
-        Number = GetPrivateProfileString(Sect, Key, "", Tmp, Tmp.Capacity, IniName)
+        Dim Length As Integer = 0
+        Length = GetPrivateProfileString(Sect, Key, "", Tmp, Tmp.Capacity, IniName)
         ' Lower-casing makes this reader case-insensitive. Unlike INIGetValueBool, text other than
         ' 0, 1, -1, true, or false returns False.
-        Value = Tmp.ToString.Substring(0, Number).ToLower
+        Value = Tmp.ToString.Substring(0, Length).ToLower
         If Not Value = "" Then
             If Value = "0" Or Value = "false" Then
                 ReturnValue = False
@@ -101,9 +101,9 @@ Public Class FunctionLib
     Public Function INIGetInt(ByVal IniName As String, ByVal Sect As String, ByVal Key As String) As Integer
         Dim Tmp As New StringBuilder(255)
         Dim Value As String = ""
-        Dim Number As Integer = 0
-        Number = GetPrivateProfileString(Sect, Key, "", Tmp, Tmp.Capacity, IniName)
-        Value = Tmp.ToString.Substring(0, Number).ToLower
+        Dim Length As Integer = 0
+        Length = GetPrivateProfileString(Sect, Key, "", Tmp, Tmp.Capacity, IniName)
+        Value = Tmp.ToString.Substring(0, Length).ToLower
         If Not Value = "" Then
             ' IsNumeric accepts fractional text, which CInt rounds using the current culture. A
             ' value beyond the Integer range throws OverflowException.

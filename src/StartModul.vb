@@ -41,7 +41,7 @@ Module StartModul
         Dim bStart As Boolean = True
         Dim sPath As String = ""
         Dim sText As String = ""
-        Dim sMee As String = ""
+        Dim sMeldung As String = ""
         Dim sCaption As String = ""
         'Wenn das Programm als Kopie läuft wird False zurückgegeben
         If AppPrevInstance() Then
@@ -75,33 +75,33 @@ Module StartModul
 
         Catch
             sText = "Zugriffsprobleme auf Laufwerk "
-            sMee = ". Das Programm kann nicht gestartet werden. Bitte wenden Sie sich an Ihren Systemadministrator!"
+            sMeldung = ". Das Programm kann nicht gestartet werden. Bitte wenden Sie sich an Ihren Systemadministrator!"
             sCaption = "Fehlermeldung"
-            MessageBox.Show(sText & sPath & sMee, sCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(sText & sPath & sMeldung, sCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
             bStart = False
             Initialisierung = bStart
             Exit Function
         End Try
 
-        sMee = ""
+        sMeldung = ""
         pp = New ClsProgrammParameter
         ' The user database status is checked only after the system database reports no problem,
         ' and Mu is created only in that case.
         If Not pp.StatusSysDB = "" Then
-            sMee = pp.StatusSysDB
+            sMeldung = pp.StatusSysDB
         Else
             Mu = New clsMultiling
             If Not pp.StatusDB = "" Then
-                sMee = pp.StatusDB
+                sMeldung = pp.StatusDB
             End If
         End If
 
         ' A database error only clears bStart; the picture folder below is still set up before
         ' returning.
-        If Not sMee = "" Then
+        If Not sMeldung = "" Then
             sText = "Zugriffsprobleme auf Datenbank."
             sCaption = "Fehlermeldung"
-            MessageBox.Show(sMee, sCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(sMeldung, sCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
             bStart = False
         End If
 
@@ -174,7 +174,7 @@ Module StartModul
     Public Sub CreateCombobox(ByRef cbx As ComboBox)
         Dim strSQL As String = ""
         Dim MyReader As OleDb.OleDbDataReader
-        Dim Read As String = ""
+        Dim Eintrag As String = ""
         ' The combo box name selects the query, so these names must match the form controls
         ' exactly.
         Select Case cbx.Name
@@ -198,8 +198,8 @@ Module StartModul
             ' texts from the database are skipped.
             .Items.Add("") 'Leerstring
             While MyReader.Read()
-                Read = pp.ConDB.GetString(0, MyReader)
-                If Not Read = "" Then .Items.Add(Read)
+                Eintrag = pp.ConDB.GetString(0, MyReader)
+                If Not Eintrag = "" Then .Items.Add(Eintrag)
             End While
             .EndUpdate()
             .SelectedIndex = 0

@@ -78,25 +78,25 @@ Friend Class clsMultiling
         Dim Retname As String
         Dim Hash As Integer
         Dim SQL As String
-        Dim dt As OleDbDataReader
+        Dim rdr As OleDbDataReader
 
         Hash = FindText.GetHashCode()
 
         SQL = "SELECT T0, Text_ID FROM Multiling " & _
             "WHERE HashCode =" & Hash.ToString & ";"
 
-        dt = mCon.ReaderRead(SQL)
+        rdr = mCon.ReaderRead(SQL)
         Index = 0
 
-        While dt.Read
-            Retname = mCon.GetString(0, dt)
+        While rdr.Read
+            Retname = mCon.GetString(0, rdr)
             If Retname = FindText Then
-                Index = mCon.GetInt(1, dt)
+                Index = mCon.GetInt(1, rdr)
                 Exit While
             End If
         End While
 
-        mCon.ReaderClos(dt)
+        mCon.ReaderClos(rdr)
 
         Return Index
 
@@ -111,19 +111,19 @@ Friend Class clsMultiling
         Dim retname As String
         Dim DE_Text As String
         Dim SQL As String
-        Dim dt As OleDbDataReader
+        Dim rdr As OleDbDataReader
 
         retname = ""
         If Index > 0 Then
             SQL = "SELECT T0, T" & Sprache.ToString & " FROM Multiling WHERE Text_ID =" & Index.ToString & ";"
-            dt = mCon.ReaderRead(SQL)
+            rdr = mCon.ReaderRead(SQL)
 
-            While dt.Read
-                DE_Text = mCon.GetString(0, dt)
-                retname = mCon.GetString(1, dt)
+            While rdr.Read
+                DE_Text = mCon.GetString(0, rdr)
+                retname = mCon.GetString(1, rdr)
                 If retname = "" Then retname = DE_Text
             End While
-            mCon.ReaderClos(dt)
+            mCon.ReaderClos(rdr)
         End If
 
         Return retname
@@ -350,7 +350,7 @@ Friend Class clsMultiling
         Dim i As Integer = 0
         Dim Hash As Integer
         Dim Retname As String
-        Dim dt As OleDbDataReader
+        Dim rdr As OleDbDataReader
         Dim SQL As String
         If GText.Length = 0 Then Return sTranslateText
 
@@ -359,13 +359,13 @@ Friend Class clsMultiling
         ' by the same hash function.
         Hash = GText.GetHashCode()
 
-        dt = mCon.ReaderRead("SELECT Text_ID, T0, T" & CStr(TranslateIn) & " FROM Multiling WHERE HashCode =" & Hash.ToString & ";")
+        rdr = mCon.ReaderRead("SELECT Text_ID, T0, T" & CStr(TranslateIn) & " FROM Multiling WHERE HashCode =" & Hash.ToString & ";")
         i = 0
-        While dt.Read
-            LastTextID = mCon.GetInt(0, dt)
-            Retname = mCon.GetString(1, dt)
+        While rdr.Read
+            LastTextID = mCon.GetInt(0, rdr)
+            Retname = mCon.GetString(1, rdr)
             If Retname = GText Then
-                sTranslateText = mCon.GetString(2, dt)
+                sTranslateText = mCon.GetString(2, rdr)
                 i = 1
                 If sTranslateText.Length = 0 Then
                     sTranslateText = GText
@@ -373,7 +373,7 @@ Friend Class clsMultiling
                 Exit While
             End If
         End While
-        mCon.ReaderClos(dt)
+        mCon.ReaderClos(rdr)
 
         If i = 0 Then
             ' New ids continue after the largest existing one, e.g. MAX 412 gives 413. The new row
@@ -410,14 +410,14 @@ Friend Class clsMultiling
         Dim SelektKnopf As ToolBarButton = Nothing
         ' X and y are screen coordinates. A 1 by 1 rectangle turns the hit tests into point tests
         ' against RectangleToScreen results.
-        Dim Screen As Drawing.Rectangle = New Drawing.Rectangle(X, y, 1, 1)
+        Dim Punkt As Drawing.Rectangle = New Drawing.Rectangle(X, y, 1, 1)
 
 
         Dim FormName As String = ctl.Name
         Dim ControlName As String = ""
         SelektCtl = Nothing
 
-        W = FindControll(ctl, Screen)
+        W = FindControll(ctl, Punkt)
 
         If Not W Is Nothing Then
 
@@ -444,7 +444,7 @@ Friend Class clsMultiling
                 Dim Rect As Drawing.Rectangle
                 For Each TabB In TabT.Buttons
                     Rect = TabT.RectangleToScreen(TabB.Rectangle)
-                    If Rect.IntersectsWith(Screen) Then
+                    If Rect.IntersectsWith(Punkt) Then
                         ControlName = TabT.Name & "/B" & TabB.Text
                         SelektCtl = W
                         SelektKnopf = TabB
@@ -462,7 +462,7 @@ Friend Class clsMultiling
                 Rect.Width = 1
                 For Each Col In MyListView.Columns
                     Rect.Width = Rect.Width + Col.Width
-                    If Rect.IntersectsWith(Screen) Then
+                    If Rect.IntersectsWith(Punkt) Then
                         ControlName = W.Name & "Ch" & Col.Index.ToString
                         SelektCtl = W
                         SelektSpalte = Col
@@ -483,7 +483,7 @@ Friend Class clsMultiling
             ' as the key.
             Dim Rect As Drawing.Rectangle
             Rect = ctl.RectangleToScreen(ctl.ClientRectangle)
-            If Rect.IntersectsWith(Screen) Then
+            If Rect.IntersectsWith(Punkt) Then
                 ControlName = ctl.Name
                 SelektCtl = ctl
             End If
@@ -491,33 +491,33 @@ Friend Class clsMultiling
         End If
 
         Dim Text_ID As Integer
-        Dim Retname As String
-        Dim Retname_ms As String
-        Dim De_ms As String
-        Dim dt As OleDbDataReader
+        Dim EText As String
+        Dim GText As String
+        Dim mText As String
+        Dim rdr As OleDbDataReader
         Dim SQL As String
         Dim RetSpr As String
 
         If FormName <> "" And ControlName <> "" Then
 
             Text_ID = 0
-            Retname_ms = ""
-            Retname = ""
-            De_ms = ""
+            GText = ""
+            EText = ""
+            mText = ""
 
             SQL = "SELECT Multiling.Text_ID, Multiling.T0, Multiling.T1, Multiling.T" & TranslateIn.ToString & " FROM MultilingElemente INNER JOIN Multiling ON MultilingElemente.TextID = " & _
                 "Multiling.Text_ID WHERE MultilingElemente.FormName={$} AND " & _
                 "MultilingElemente.ControlName={$};"
 
             SQL = mCon.ImplantSQL(SQL, FormName, ControlName)
-            dt = mCon.ReaderRead(SQL)
-            If dt.Read Then
-                Text_ID = mCon.GetInt(0, dt)
-                Retname_ms = mCon.GetString(1, dt)
-                Retname = mCon.GetString(2, dt)
-                De_ms = mCon.GetString(3, dt)
+            rdr = mCon.ReaderRead(SQL)
+            If rdr.Read Then
+                Text_ID = mCon.GetInt(0, rdr)
+                GText = mCon.GetString(1, rdr)
+                EText = mCon.GetString(2, rdr)
+                mText = mCon.GetString(3, rdr)
             End If
-            mCon.ReaderClos(dt)
+            mCon.ReaderClos(rdr)
 
             ' Only keys that already have a MultilingElemente row joined to a text are editable;
             ' for any other key nothing happens.
@@ -526,24 +526,24 @@ Friend Class clsMultiling
                 Dim DlgT As CFrmMulilingForm = New CFrmMulilingForm()
                 RetSpr = pp.Sprachen.GetNameDisplay(TranslateIn)
 
-                If DlgT.StarteForm(Retname_ms, Retname, De_ms, Text_ID, RetSpr) Then
+                If DlgT.StarteForm(GText, EText, mText, Text_ID, RetSpr) Then
                     ' The edited text is saved into the current language column only when it
                     ' changed. T0 is never written from here.
-                    If De_ms <> DlgT.txtMultiling.Text And TranslateIn <> 0 Then
+                    If mText <> DlgT.txtMultiling.Text And TranslateIn <> 0 Then
 
-                        De_ms = DlgT.txtMultiling.Text
+                        mText = DlgT.txtMultiling.Text
                         SQL = "UPDATE Multiling SET T" & TranslateIn.ToString & "={$} WHERE Text_ID = {#};"
-                        SQL = mCon.ImplantSQL(SQL, De_ms, Text_ID)
+                        SQL = mCon.ImplantSQL(SQL, mText, Text_ID)
                         mCon.ExecuteNQ(SQL)
                     End If
                     DlgT.Close()
                     DlgT = Nothing
                     If Not IsNothing(SelektSpalte) Then
-                        SelektSpalte.Text = De_ms
+                        SelektSpalte.Text = mText
                     ElseIf Not IsNothing(SelektKnopf) Then
-                        SelektKnopf.Text = De_ms
+                        SelektKnopf.Text = mText
                     Else
-                        SelektCtl.Text = De_ms
+                        SelektCtl.Text = mText
                     End If
                 End If
             End If
@@ -647,13 +647,13 @@ Public Class ClsProgrammParameter
     Private Function MakeConectionSys() As Boolean
 
         Dim ConString As String
-        Dim Backtext As Boolean = True
-        Dim Dummy As String = "MikroSystem.UDL"
+        Dim Verbunden As Boolean = True
+        Dim UdlDatei As String = "MikroSystem.UDL"
         ConString = ""
         Try
             ' A .UDL file next to the program takes precedence over the built-in Jet connection.
-            If System.IO.File.Exists(mPath & Dummy) = True Then
-                ConString = "File Name = " & mPath & Dummy
+            If System.IO.File.Exists(mPath & UdlDatei) = True Then
+                ConString = "File Name = " & mPath & UdlDatei
             Else
                 ConString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & mPath & "MikroSystem.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
             End If
@@ -662,19 +662,19 @@ Public Class ClsProgrammParameter
             mConSys.OpenConnection()
 
         Catch ex As OleDb.OleDbException
-            Backtext = False
+            Verbunden = False
             mStatusSysDB = ex.Message
-            Return Backtext
+            Return Verbunden
         End Try
 
-        Return Backtext
+        Return Verbunden
     End Function
 
     Private Function MakeConectionDB() As Boolean
 
         Dim ConString As String
-        Dim Backtext As Boolean = True
-        Dim Dummy As String = "MikrosDB.UDL"
+        Dim Verbunden As Boolean = True
+        Dim UdlDatei As String = "MikrosDB.UDL"
         ConString = ""
         Try
             ' Order of choice: an .mdf attached to the local SQL Express instance, then a .UDL
@@ -683,8 +683,8 @@ Public Class ClsProgrammParameter
             If System.IO.File.Exists(mPath & "MikrosDB.mdf") = True Then
                 ConString = "Provider=SQLNCLI.1;Integrated Security=SSPI;Persist Security Info=False;" & _
                             "User ID=sa;Data Source=.\sqlexpress;AttachDBFilename=" & mPath & "MikrosDB.mdf"
-            ElseIf System.IO.File.Exists(mPath & Dummy) = True Then
-                ConString = "File Name = " & mPath & Dummy
+            ElseIf System.IO.File.Exists(mPath & UdlDatei) = True Then
+                ConString = "File Name = " & mPath & UdlDatei
             Else
                 ConString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & mPath & "MikrosDB.mdb"
             End If
@@ -693,11 +693,11 @@ Public Class ClsProgrammParameter
 
         Catch ex As OleDb.OleDbException
             mStatusDB = ex.Message
-            Backtext = False
-            Return Backtext
+            Verbunden = False
+            Return Verbunden
         End Try
 
-        Return Backtext
+        Return Verbunden
     End Function
 
     ' Detect the current user's culture information.

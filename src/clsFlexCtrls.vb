@@ -132,7 +132,7 @@ Public Class clsFlexScreen
 
         Dim fxc As Flexctrl
         Dim ct As Control
-        Dim sWidth As Single
+        Dim sFontSize As Single
 
         Dim zNeu As Point
         Dim gNeu As Size
@@ -144,8 +144,8 @@ Public Class clsFlexScreen
 
             ' Font size is the window height divided by the stored ratio, e.g. 900 / (600 / 8.25)
             ' gives 12.375 points.
-            sWidth = wHeight / fxc.FontSize
-            ct.Font = New Font(ct.Font.Name, sWidth, ct.Font.Style, GraphicsUnit.Point, 0)
+            sFontSize = wHeight / fxc.FontSize
+            ct.Font = New Font(ct.Font.Name, sFontSize, ct.Font.Style, GraphicsUnit.Point, 0)
 
             'size
             gNeu = New Size(wWidth / fxc.Width, wHeight / fxc.Height)

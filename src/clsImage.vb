@@ -153,14 +153,14 @@ Public Class clsImages
     Public Sub SaveAllPictures(ByVal ObjektID As Integer)
         iObjektID = ObjektID
         If iObjektID = 0 Then Exit Sub
-        Dim instr As String
-        instr = MyCon.ImplantSQL("DELETE FROM Pictures WHERE ObjektID = {#};", iObjektID)
-        MyCon.ExecuteNQ(instr)
-        Dim test As clsImage
-        For Each test In Me.List
-            instr = "INSERT INTO Pictures (ObjektID,Picture,X,Y,Objektiv,Kamera) VALUES({#},{$},{#},{#},{$},{$});"
-            instr = MyCon.ImplantSQL(instr, iObjektID, test.Picture, test.X, test.Y, test.Objektiv, test.Kamera)
-            test.id = MyCon.ExecuteQKey(instr)
+        Dim strSQL As String
+        strSQL = MyCon.ImplantSQL("DELETE FROM Pictures WHERE ObjektID = {#};", iObjektID)
+        MyCon.ExecuteNQ(strSQL)
+        Dim Bild As clsImage
+        For Each Bild In Me.List
+            strSQL = "INSERT INTO Pictures (ObjektID,Picture,X,Y,Objektiv,Kamera) VALUES({#},{$},{#},{#},{$},{$});"
+            strSQL = MyCon.ImplantSQL(strSQL, iObjektID, Bild.Picture, Bild.X, Bild.Y, Bild.Objektiv, Bild.Kamera)
+            Bild.id = MyCon.ExecuteQKey(strSQL)
         Next
         ' Reloaded in place of the saved items, so each picture is listed once
         Me.List.Clear()

@@ -264,7 +264,7 @@ Public Class clsObjekt
     ''' in einer Routine, da das global, nicht nur für Objekte erfolgen kann
     ''' </remarks>
     Private Function CreateNewNummer() As String
-        Dim returnstr As Integer
+        Dim NeueNummer As Integer
         Select Case pp.Nummernkreis
             Case 1 'Jahre
                 Dim sqlstr As String
@@ -282,11 +282,11 @@ Public Class clsObjekt
                         tmp = 1
                     End If
                     Dim tstrp As String = Now.Year.ToString.Substring(2) & Now.Month.ToString.PadLeft(2, "0"c) & tmp.ToString.PadLeft(4, "0"c)
-                    returnstr = CInt(tstrp)
+                    NeueNummer = CInt(tstrp)
                 ElseIf tstr = "" Then
                     Dim n As Integer = 1
                     Dim tstrp As String = Now.Year.ToString.Substring(2) & Now.Month.ToString.PadLeft(2, "0"c) & n.ToString.PadLeft(4, "0"c)
-                    returnstr = CInt(tstrp)
+                    NeueNummer = CInt(tstrp)
                 ElseIf tstr <> "" Then
                     'Nicht numerischer Wert im Feld
                     'letzte Zahlenangaben darauf prüfen
@@ -301,7 +301,7 @@ Public Class clsObjekt
                     End If
 
                     Dim tstrp As String = Now.Year.ToString.Substring(2) & Now.Month.ToString.PadLeft(2, "0"c) & n.ToString.PadLeft(4, "0"c)
-                    returnstr = CInt(tstrp)
+                    NeueNummer = CInt(tstrp)
                 End If
             Case 0 'global
                 Dim sqlstr As String
@@ -320,9 +320,9 @@ Public Class clsObjekt
                 Else
                     n = 1
                 End If
-                returnstr = n
+                NeueNummer = n
         End Select
-        Return returnstr.ToString
+        Return NeueNummer.ToString
     End Function
     ''' <summary>
     '''  Test, ob schon vorhanden 

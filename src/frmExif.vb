@@ -39,8 +39,8 @@ Public Class frmExif
             Dim myImage As Image = Image.FromFile(IO.Path.GetFullPath(DateiName))
 
             ' Extract the property item values.
-            Dim Ascii As Encoding
-            Ascii = Encoding.Default
+            Dim Ansi As Encoding
+            Ansi = Encoding.Default
             Dim myPropertyItem As PropertyItem
             Dim i As Integer
             Dim str As String = String.Empty
@@ -60,10 +60,10 @@ Public Class frmExif
                         ListItm = lvProp.Items.Add("Producer")
                         ' These text values end with a null byte, which Len - 1 drops.
                         ' Encoding.Default is the system ANSI code page.
-                        ListItm.SubItems.Add(Ascii.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
+                        ListItm.SubItems.Add(Ansi.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
                     Case ExifTagEnum.Model
                         ListItm = lvProp.Items.Add("Model")
-                        ListItm.SubItems.Add(Ascii.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
+                        ListItm.SubItems.Add(Ansi.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
                     Case ExifTagEnum.XResolution
                         ListItm = lvProp.Items.Add("X Resolution")
                         ' The value shown comes from the image's DPI, not the tag bytes.
@@ -75,10 +75,10 @@ Public Class frmExif
                         ListItm.SubItems.Add(str)
                     Case ExifTagEnum.Software
                         ListItm = lvProp.Items.Add("Software")
-                        ListItm.SubItems.Add(Ascii.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
+                        ListItm.SubItems.Add(Ansi.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
                     Case ExifTagEnum.DateTime
                         ListItm = lvProp.Items.Add("Date Time")
-                        ListItm.SubItems.Add(Ascii.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
+                        ListItm.SubItems.Add(Ansi.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
 
                     Case ExifTagEnum.FNumber
                         ListItm = lvProp.Items.Add("Aperture")
@@ -95,7 +95,7 @@ Public Class frmExif
 
                     Case ExifTagEnum.DateTimeOriginal
                         ListItm = lvProp.Items.Add("Date Time Original")
-                        ListItm.SubItems.Add(Ascii.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
+                        ListItm.SubItems.Add(Ansi.GetString(myPropertyItem.Value, 0, myPropertyItem.Len - 1))
                     Case ExifTagEnum.FocalLength
                         ListItm = lvProp.Items.Add("Focal Length")
                         ' Numerator over denominator, stored in an Integer, so 185/10 gives 18.5,
@@ -108,12 +108,12 @@ Public Class frmExif
                         ' The numerator is at byte 0 and the denominator at byte 4, each read as
                         ' 16 bits. A denominator of 10 is shown as a decimal, e.g. 5/10 as 0.5 in
                         ' the current culture; otherwise the fraction is shown, e.g. 1/250.
-                        Dim a1 As Integer = BitConverter.ToInt16(myPropertyItem.Value, 0)
-                        Dim a2 As Integer = BitConverter.ToInt16(myPropertyItem.Value, 4)
-                        If a2 = 10 Then
-                            str = Math.Round(a1 / 10, 1).ToString
+                        Dim Zaehler As Integer = BitConverter.ToInt16(myPropertyItem.Value, 0)
+                        Dim Nenner As Integer = BitConverter.ToInt16(myPropertyItem.Value, 4)
+                        If Nenner = 10 Then
+                            str = Math.Round(Zaehler / 10, 1).ToString
                         Else
-                            str = a1.ToString & "/" & a2.ToString
+                            str = Zaehler.ToString & "/" & Nenner.ToString
                         End If
                         ListItm.SubItems.Add(str & " Sek.")
                 End Select
