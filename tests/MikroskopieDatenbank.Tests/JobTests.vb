@@ -1,9 +1,9 @@
-''' <summary>Ein kurzer Test je Aufgabe aus JOBS.md, durch das Fenster wie der Benutzer.</summary>
+''' <summary>Ein kurzer Test je Aufgabe des Programms, durch das Fenster wie der Benutzer.</summary>
 <Collection("Programm")>
 Public Class JobTests
 
     <Fact>
-    Public Sub Job01_StartOeffnetLetztenDatensatzUndFensterlage()
+    Public Sub StartOeffnetLetztenDatensatzUndFensterlage()
         Dim F = Fenster("[Setings]|Lastobjekt=7|[Window]|Top=10|Left=20|Height=600|Width=900|[Tab]|SelectedIndex=4|[ListViewColumn]|Datum=77", Objekt("7", "Lunge"), Objekt("9", "Leber"), "INSERT INTO Schnitttext (Schnitttext) VALUES ('Quer');")
         Assert.Equal("Lunge", F.tbxBezeichnung.Text)
         Assert.Equal(900, F.Width)
@@ -29,7 +29,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job02_ZweiteKopieStartetNicht()
+    Public Sub ZweiteKopieStartetNicht()
         Neu("[Setings]|Lastobjekt=7", Objekt("7", "Lunge"))
         Dim Start As New ProcessStartInfo(Ordner & "MikroskopieDatenbank", "MikroskopieDatenbank.exe") With {.WorkingDirectory = Ordner, .UseShellExecute = False}
         Dim Erste As Process = Process.Start(Start)
@@ -49,7 +49,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job03_FehlendeDatenbankMeldetUndSchliesst()
+    Public Sub FehlendeDatenbankMeldetUndSchliesst()
         Neu(Nothing)
         File.Delete(Ordner & "MikrosDB.mdb")
         Dim Titel As String = ""
@@ -65,7 +65,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job04_BlaetternAufDatensatzUndLinks()
+    Public Sub BlaetternAufDatensatzUndLinks()
         Dim F = Fenster(Nothing, Objekt("1", "A"), Objekt("2", "B"), Objekt("3", "C"))
         Assert.Equal("3", F.tbxObjektNr.Text)
         F.btnPos1.PerformClick()
@@ -87,7 +87,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job05_NeuerDatensatzMitNummerImFormatJJMM()
+    Public Sub NeuerDatensatzMitNummerImFormatJJMM()
         Dim F = Fenster(Nothing)
         F.btnNew.PerformClick()
         F.tbxBezeichnung.Text = "Lunge"
@@ -100,7 +100,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job06_KopieAlsNeuerDatensatz()
+    Public Sub KopieAlsNeuerDatensatz()
         Dim F = Fenster("[Nummernkreis]|Nummer=0", Objekt("1", "Lunge"))
         F.btnNeuCopy.PerformClick()
         Assert.Equal("", F.tbxObjektNr.Text)
@@ -111,7 +111,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job07_LoeschenNachBestaetigung()
+    Public Sub LoeschenNachBestaetigung()
         Dim F = Fenster(Nothing, Objekt("1", "Lunge"))
         Antworte(Sub(D) Klicke(D, "Yes"))
         F.btnDelete.PerformClick()
@@ -121,7 +121,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job08_GespeicherterTextAusDerListe()
+    Public Sub GespeicherterTextAusDerListe()
         Dim F = Fenster(Nothing, "INSERT INTO Fixiertext (Fixiertext) VALUES ('Formalin'), ('Alkohol');")
         F.cbFixierung.SelectedIndex = 2
         Assert.Equal("Alkohol", F.tbxFixierung.Text)
@@ -129,7 +129,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job09_BilderordnerWaehlenUndZaehlen()
+    Public Sub BilderordnerWaehlenUndZaehlen()
         Dim Pfad As String = Bilder("Lunge", 3)
         File.WriteAllText(Pfad & "notiz.txt", "")
         Dim F = Fenster("[Pictures]|Intern=1", Objekt("1", "Lunge"), Objekt("2", "Leber", Pfad:="/nicht/da"))
@@ -158,7 +158,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job10_BilderEinzelnAuswaehlen()
+    Public Sub BilderEinzelnAuswaehlen()
         Dim Pfad As String = Bilder("Lunge", 2)
         Dim Anders As String = Bilder("Leber", 1)
         Dim F = Fenster("[Pictures]|Intern=1", Objekt("1", "Leber", Pfad:="\\Leber", Einzeln:=1), Objekt("2", "Lunge", Pfad:="\\Lunge"))
@@ -208,7 +208,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job11_VorschaubilderZeigenUndBlaettern()
+    Public Sub VorschaubilderZeigenUndBlaettern()
         Dim Pfad As String = Bilder("Lunge", 6)
         Dim F = Fenster(Nothing, Objekt("1", "Lunge", Pfad:=Pfad), Objekt("2", "Lunge", Pfad:=Pfad, Sofort:=1))
         Assert.NotNull(F.PictureBox1.Image)
@@ -226,7 +226,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job12_BildImZugeordnetenProgrammOeffnen()
+    Public Sub BildImZugeordnetenProgrammOeffnen()
         Dim Pfad As String = Bilder("Lunge", 1)
         Dim F = Fenster(Nothing, Objekt("1", "Lunge", Pfad:=Pfad, Sofort:=1))
         ' das leere zweite Feld öffnet nichts
@@ -238,7 +238,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job13_ExifDatenZeigen()
+    Public Sub ExifDatenZeigen()
         Dim Pfad As String = Bilder("Lunge", 1)
         ' Exif hinter dem Dateianfang: Blende 280/100 und Brennweite 350/10 im Exif-Verzeichnis
         Dim Exif As New List(Of Byte) From {&HFF, &HD8, &HFF, &HE1, 0, 80, 69, 120, 105, 102, 0, 0,
@@ -261,7 +261,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job14_KoordinatenKameraObjektivEinesBildes()
+    Public Sub KoordinatenKameraObjektivEinesBildes()
         Dim Pfad As String = Bilder("Lunge", 1)
         Dim F = Fenster(Nothing, Objekt("1", "Lunge", Pfad:=Pfad, Einzeln:=1, Sofort:=1), "INSERT INTO Pictures (ObjektID, Picture) VALUES (1, 'bild1.jpg');")
         Antworte(Sub(D)
@@ -281,7 +281,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job15_BildschirmfotoDrucken()
+    Public Sub BildschirmfotoDrucken()
         Dim Ablage As String = Environment.GetEnvironmentVariable("HOME") & "/PDF"
         Directory.CreateDirectory(Ablage)
         Dim Vorher As Integer = Directory.GetFiles(Ablage).Length
@@ -293,7 +293,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job16_LinksEinesDatensatzes()
+    Public Sub LinksEinesDatensatzes()
         Dim F = Fenster(Nothing, Objekt("1", "Lunge"))
         F.TabControl1.SelectedTab = F.tpLinkliste
         F.btnLinkNew.PerformClick()
@@ -323,7 +323,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job17_ListeNachZeitraumSortierenOeffnen()
+    Public Sub ListeNachZeitraumSortierenOeffnen()
         Dim F = Fenster(Nothing, Objekt("1", "Monat"), Objekt("2", "Jahr", Now.ToString("yyyy-01-01 00:00:00")), Objekt("3", "Alt", "2001-05-05 00:00:00"), "UPDATE Objekte SET Bemerkung = 'a' || char(10) || 'b';")
         If Now.Month = 1 Then Return
         F.TabControl1.SelectedTab = F.TabPage2
@@ -343,7 +343,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job18_SucheUndGespeicherteSuchparameter()
+    Public Sub SucheUndGespeicherteSuchparameter()
         Dim F = Fenster("[ListSelect]|Select=2", Objekt("1", "Lunge"), Objekt("2", "Leber"), Objekt("3", "Niere"))
         F.TabControl1.SelectedTab = F.TabPage2
         F.cbFelder.SelectedIndex = 1
@@ -365,7 +365,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job19_ExportAlsCsv()
+    Public Sub ExportAlsCsv()
         Dim F = Fenster(Nothing, Objekt("1", "Lunge; Mensch"), Objekt("2", "Leber ""alt"""), Objekt("3", "Niere"))
         F.TabControl1.SelectedTab = F.TabPage2
         F.cbFelder.SelectedIndex = 9
@@ -391,7 +391,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job20_NummernkreisUndBilderordnerInMikroIni()
+    Public Sub NummernkreisUndBilderordnerInMikroIni()
         Dim F = Fenster(Nothing)
         F.TabControl1.SelectedTab = F.TabPage3
         F.rbFrei.Checked = True
@@ -407,7 +407,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job21_TextlistenPflegen()
+    Public Sub TextlistenPflegen()
         Dim F = Fenster(Nothing, "INSERT INTO Färbetext (FärbeText) VALUES ('HE'), ('Giemsa');")
         F.TabControl1.SelectedTab = F.TabPage3
         F.btnSchnitt.PerformClick()
@@ -436,7 +436,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job22_SpracheWaehlenUndUebersetzen()
+    Public Sub SpracheWaehlenUndUebersetzen()
         Dim F = Fenster(Nothing)
         F.TabControl1.SelectedTab = F.TabPage4
         F.cbSprache.SelectedItem = "Englisch"
@@ -452,7 +452,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job23_TextUebersetzenMitAltStrgL()
+    Public Sub TextUebersetzenMitAltStrgL()
         Dim F = Fenster("[Sprache]|Sprachnummer=1")
         Cursor.Position = F.Label2.PointToScreen(New Point(F.Label2.Width \ 2, F.Label2.Height \ 2))
         Application.DoEvents()
@@ -468,7 +468,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job24_SchliessenSchreibtMikroIni()
+    Public Sub SchliessenSchreibtMikroIni()
         Dim F = Fenster(Nothing, Objekt("5", "Lunge"))
         F.TabControl1.SelectedTab = F.TabPage2
         F.rbJahr.Checked = True
@@ -489,7 +489,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job25_FensterGroesseSkaliertSteuerelemente()
+    Public Sub FensterGroesseSkaliertSteuerelemente()
         Dim F = Fenster(Nothing)
         Dim Links As Integer = F.btnSave.Left
         Dim Schrift As Single = F.btnSave.Font.Size
