@@ -260,7 +260,7 @@ Friend Class clsMultiling
                         For Each SpName In k.Columns
                             If SpName.Text.Length > 0 Then
                                 ' Column keys have no slash, e.g. column 1 of "lvListe" gives
-                                ' "lvListeCh1". ViewFormControl builds the same form at 409.
+                                ' "lvListeCh1". ViewFormControl builds the same form.
                                 SpName.Text = Elemente(ctl.Name & "Ch" & SpName.Index.ToString, SpName.Text)
                             End If
                         Next
